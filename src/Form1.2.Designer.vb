@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem180 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ButtonRedaction As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStripRedaction As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItemWhite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemBlack As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents ButtonBorders As System.Windows.Forms.Button
+    Friend WithEvents ButtonAnnotation As System.Windows.Forms.Button
+    Friend WithEvents ButtonWatermark As System.Windows.Forms.Button
+    Friend WithEvents ButtonRestore As System.Windows.Forms.Button
+    Friend WithEvents ButtonDeskew As System.Windows.Forms.Button
+    Friend WithEvents ButtonFormat As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStripDeskew As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItemAuto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemManual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LabelInfo As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStripBorderClean As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItemWhiteBorders As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemWhiteFlood As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelOptions As System.Windows.Forms.Panel
+    Friend WithEvents ContextMenuStripThumbnails As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItemExcludePage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemMovePage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MoveToNextPlankPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MovePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcludePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RotatePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RedactionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CleanBordersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AnnotationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WatermarkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeskewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InvertPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FormattingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RestorePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClockwiseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CounterClockwiseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpsideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BlackToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WhiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutomaticToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

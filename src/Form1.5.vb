@@ -1,0 +1,522 @@
+Imports System.IO
+Imports System.Drawing.Imaging
+Imports O2S.Components.PDFRender4NET
+Imports O2S.Components.PDF4NET
+Imports System.Drawing.Printing
+Imports Vintasoft.Twain
+Imports Vintasoft.Imaging
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private Sub PictureBox2_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseMove
+
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Left AndAlso PictureBox2.Cursor.Equals(Cursors.Cross) Then
+
+                rect.X = startpoint.X
+                rect.Y = startpoint.Y
+
+                ' The previous frame or line is drawn again before endpoint moves. Reversible
+                ' drawing inverts pixels, so the second draw erases the first. Reordering these
+                ' steps leaves trails on screen.
+                rect.Width = (endpoint.X - startpoint.X)
+                rect.Height = (endpoint.Y - startpoint.Y)
+                If MouseUpMethod = "deskew" Then
+                    ControlPaint.DrawReversibleLine(startpoint, endpoint, PictureBox2.BackColor)
+                Else
+                    ControlPaint.DrawReversibleFrame(rect, Color.FromArgb(255, 0, 255, 255), FrameStyle.Thick)
+                End If
+
+                ' endpoint is in screen coordinates, as the reversible drawing calls require.
+                ' startpoint must be in the same coordinates for the width and height to make
+                ' sense.
+                endpoint = PictureBox2.PointToScreen(New Point(e.X, e.Y))
+                rect.Width = (endpoint.X - startpoint.X)
+                rect.Height = (endpoint.Y - startpoint.Y)
+
+                If MouseUpMethod = "deskew" Then
+                    ControlPaint.DrawReversibleLine(startpoint, endpoint, PictureBox2.BackColor)
+                Else
+                    ControlPaint.DrawReversibleFrame(rect, Color.FromArgb(255, 0, 255, 255), FrameStyle.Thick)
+                End If
+
+            End If
+
+        Catch ex As Exception
+        End Try
+    End Sub
+
+
+    Private Sub PictureBox2_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
+        Dim tempXo As Point
+        Dim tempx As Integer
+        Dim tempy As Integer
+        Try
+            Application.DoEvents()
+            lastMousex = e.X
+            lastMouseY = e.Y
+
+            If lastMousex < startpoint.X Then
+                rect.X = lastMousex
+                rect.Width = startpoint.X - lastMousex
+            End If
+            If lastMouseY < startpoint.Y Then
+                rect.Y = lastMouseY
+                rect.Height = startpoint.Y - lastMouseY
+            End If
+
+            Application.DoEvents()
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                If PictureBox2.Cursor.Equals(Cursors.Cross) Then
+                    ' A drag of 7 pixels or less in either direction counts as a click. The
+                    ' refresh wipes the rubber band and the cursor leaves selection mode.
+                    If rect.Width > 7 And rect.Height > 7 Then
+                        ' Screen position of the picture box origin. It is used to turn the screen
+                        ' points below into picture box coordinates and to position the menu.
+                        tempXo = PictureBox2.PointToScreen(New Point(0, 0))
+                        PictureBox2.Cursor = Cursors.Default
+                        If MouseUpMethod = "clean" Or MouseUpMethod = "deskew" Then
+                            ' Places the menu at the cursor, relative to the form's outer bounds
+                            ' and 40 pixels higher. For example, e.X = 100, box origin X = 250 and
+                            ' Me.Left = 200 give X = 150.
+                            ContextMenuConfirmCrop.Show(Me, New Point(e.X + tempXo.X - Me.Left, e.Y + tempXo.Y - Me.Top - 40))
+                            PictureBox2.Refresh()
+                            PictureBox2.Cursor = Cursors.Default
+                        ElseIf MouseUpMethod = "black" Or MouseUpMethod = "white" Then
+                            ' Swaps the corners so startpoint is top-left. The stored width and
+                            ' height are then never negative, whichever way the user dragged.
+                            If endpoint.X < startpoint.X Then
+                                tempx = endpoint.X
+                                endpoint.X = startpoint.X
+                                startpoint.X = tempx
+                            End If
+                            If endpoint.Y < startpoint.Y Then
+                                tempy = endpoint.Y
+                                endpoint.Y = startpoint.Y
+                                startpoint.Y = tempy
+                            End If
+                            ' The counter moves before the write, so the slots in use are those
+                            ' after the value lastrect2 had on entry. If rect2 is too short, the
+                            ' exception is caught and no menu is shown, but lastrect2 stays
+                            ' incremented.
+                            lastrect2 = lastrect2 + 1
+                            ' Stored in picture box coordinates, not screen coordinates.
+                            rect2(lastrect2).X = startpoint.X - tempXo.X
+                            rect2(lastrect2).Y = startpoint.Y - tempXo.Y
+                            rect2(lastrect2).Width = endpoint.X - startpoint.X
+                            rect2(lastrect2).Height = endpoint.Y - startpoint.Y
+
+                            Application.DoEvents()
+                            PictureBox2.Refresh()
+                            ContextMenuConfirmTripple.Show(Me, New Point(e.X + tempXo.X - Me.Left, e.Y + tempXo.Y - Me.Top - 40))
+                        End If
+                    Else
+                        PictureBox2.Refresh()
+                        PictureBox2.Cursor = Cursors.Default
+                    End If
+                Else
+                    PictureBox2.Refresh()
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+
+    Private Sub Form1_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+        mainformactive = False
+    End Sub
+
+    ''' <summary>
+    ''' Returns Nothing when no encoder matches or an error occurs.
+    ''' </summary>
+    Function GetCodecInfo(ByVal mimeType As String) As ImageCodecInfo
+        Dim j As Integer
+        Dim encoders() As ImageCodecInfo
+        Try
+            encoders = ImageCodecInfo.GetImageEncoders()
+            For j = 0 To encoders.Length
+                If encoders(j).MimeType = mimeType Then
+                    Return encoders(j)
+                End If
+            Next
+            Return Nothing
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        Invalidate() ' Makes the form repaint itself.
+        ' Resizing is deferred to the timer tick instead of running on every resize event. The
+        ' tick stops the timer, so resizewindow runs once per tick.
+        Timer1.Start()
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        resizewindow(1)
+        Timer1.Stop()
+    End Sub
+
+    Public Sub checklicense()
+
+        Try
+            ' Short codes fall back to demo mode with no message. A licensecode of Nothing throws
+            ' here and the catch also selects demo mode.
+            If licensecode.Length < 12 Then
+                demoversion = True
+                licensecode = ""
+                Return
+            End If
+
+            Dim strlicense As String = licensecode
+            Dim tempAsc(9) As Integer
+            Dim key As Integer
+            Dim strdate As String
+            Dim dashpos As Integer
+            Dim keyid As Integer
+            Dim keycheck As Long
+
+            ' Anything after the first dash is split off, but only when the dash is past index 1.
+            ' Only the part before it is checked.
+            dashpos = strlicense.IndexOf("-")
+
+            If dashpos > 1 Then
+                strdate = strlicense.Substring(dashpos + 1).Trim()
+                strlicense = strlicense.Substring(0, dashpos)
+            End If
+
+            ' The first 8 characters feed the checksum, each as its character code minus 65.
+            For i As Integer = 0 To 7
+                tempAsc(i) = Asc(strlicense.Substring(i, 1)) - 65
+                key = key + tempAsc(i) * 31
+            Next
+            key = key - tempAsc(3) * 3
+            key = 1500 + key
+
+            ' Characters 9 to 12 must equal the checksum written in decimal.
+            If strlicense.Substring(8, 4) <> key.ToString Then
+                demoversion = True
+                licensecode = ""
+                MessageBox.Show("You have entered an incorrect license code.  System reverts back to Demo mode**.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                Return
+            End If
+
+            ' Characters 13 to 15 and 16 to 24 are converted from text to numbers. A shorter or
+            ' non-numeric code throws, and the catch silently selects demo mode.
+            keycheck = strlicense.Substring(15, 9)
+            keyid = strlicense.Substring(12, 3) - 100
+
+            ' The 9-digit number modulo 37 must equal the 3-digit field minus 100.
+            If keycheck Mod 37 <> keyid Then
+
+                demoversion = True
+                licensecode = ""
+                MessageBox.Show("You have entered an incorrect license code.  System reverts back to Demo mode***.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                Return
+
+            Else
+                demoversion = False
+            End If
+        Catch ex As Exception
+            demoversion = True
+
+            Return
+
+        End Try
+
+    End Sub
+
+    Public Sub createvimage()
+        Dim bmp As BitmapData
+        Dim memptr As Integer
+        Dim pptr As Integer
+        Dim rect As Rectangle
+        Dim i As Integer
+        Dim k As Integer
+        Dim t As Integer
+        Dim stride As Integer
+        Dim width As Integer = pageimage.Width
+        Dim height As Integer = pageimage.Height
+
+        rect = New Rectangle(0, 0, width, height)
+        Try
+
+            ' 1-bit and 8-bit pages are copied as they are. Every other format is locked as 24-bit
+            ' RGB, 3 bytes per pixel.
+            If pageimage.PixelFormat = PixelFormat.Format1bppIndexed Then
+                bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format1bppIndexed)
+                ' Get the pointer to the first row of the image data.
+                pptr = bmp.Scan0.ToInt32()
+                ' For now, just assume there is only one plane.
+                If vimage.BuffWidth <> 0 Then freeimage(vimage)
+                ' Any previous buffer is freed first; a BuffWidth of 0 means none is allocated.
+                ' The same rule applies before every allocimage call below.
+                rcode = allocimage(vimage, width, height, 1)
+                ' Source and destination row sizes can differ because of padding. Offsets are
+                ' therefore computed from bmp.Stride and BuffWidth separately.
+                stride = bmp.Stride
+                memptr = vimage.Ibuff
+                ' Rows are written bottom-up: bitmap row i goes to buffer row height - i - 1. With
+                ' height 100, row 0 lands in row 99.
+                For i = 0 To height - 1
+                    k = i * stride
+                    ' This is where you would want to do the actual 
+                    t = (height - i - 1) * vimage.BuffWidth
+                    ' processing of the input data.
+                    CopyData(memptr + t, pptr + k, width / 8)
+                Next
+            ElseIf pageimage.PixelFormat = PixelFormat.Format8bppIndexed Then
+                bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format8bppIndexed)
+                pptr = bmp.Scan0.ToInt32()
+                ' For now, just assume there is only one plane.
+                If vimage.BuffWidth <> 0 Then freeimage(vimage)
+                rcode = allocimage(vimage, width, height, 8)
+                stride = bmp.Stride
+                memptr = vimage.Ibuff
+                For i = 0 To height - 1
+                    k = i * stride
+                    ' This is where you would want to do the actual 
+                    t = (height - i - 1) * vimage.BuffWidth
+                    ' processing of the input data.
+                    CopyData(memptr + t, pptr + k, width)
+                Next
+            Else
+
+                bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+                ' Get the pointer to the first row of the image data.
+                pptr = bmp.Scan0.ToInt32()
+                ' For now, just assume there is only one plane.
+                If vimage.BuffWidth <> 0 Then freeimage(vimage)
+                rcode = allocimage(vimage, width, height, 24)
+                stride = bmp.Stride
+                memptr = vimage.Ibuff
+                For i = 0 To height - 1
+                    k = i * stride
+                    ' This is where you would want to do the actual 
+                    t = (height - i - 1) * vimage.BuffWidth
+                    ' processing of the input data.
+                    CopyData(memptr + t, pptr + k, width * 3)
+                Next
+            End If
+            pageimage.UnlockBits(bmp)
+        Catch ex As Exception
+            MessageBox.Show("Error CreateVimage", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Builds vimage as a 1-bit image in two steps: 24-bit RGB in vimage2, then palette indices in
+    ''' vimage3, then 1 bit in vimage. Both intermediates are freed at the end.
+    ''' </summary>
+    Public Sub createvimage_1bit(ByVal pageimage As System.Drawing.Bitmap, ByVal deletebmp As Boolean)
+        Dim bmp As BitmapData
+        Dim memptr As Integer
+        Dim pptr As Integer
+        Dim rect As Rectangle
+        Dim i As Integer
+        Dim k As Integer
+        Dim t As Integer
+        Dim stride As Integer
+        Dim width As Integer
+        Dim height As Integer
+        Dim IntPtr1 As IntPtr
+        Dim Nodither As Integer
+
+        Try
+
+
+            width = pageimage.Width
+            height = pageimage.Height
+            rect = New Rectangle(0, 0, width, height)
+            bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+            pptr = bmp.Scan0.ToInt32()
+            ' For now, just assume there is only one plane.
+            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+            rcode = allocimage(vimage2, width, height, 24)
+            stride = bmp.Stride
+            memptr = vimage2.Ibuff
+            For i = 0 To height - 1
+                k = i * stride
+                ' This is where you would want to do the actual 
+                t = (height - i - 1) * vimage2.BuffWidth
+                ' processing of the input data.
+                CopyData(memptr + t, pptr + k, width * 3)
+            Next
+            pageimage.UnlockBits(bmp)
+
+            ' With deletebmp set, the caller's bitmap is disposed after its pixels are copied. The
+            ' caller must not use it afterwards.
+            If deletebmp Then pageimage.Dispose()
+            '24 bit to 8 bit conversion
+            '' Convert 8-bit to 1-bit
+            IntPtr1 = Nothing
+            If vimage3.BuffWidth <> 0 Then freeimage(vimage3)
+            rcode = allocimage(vimage3, width, height, 8)
+
+            ' Convert the RGB data of Vimage1 into pal color index and 
+            ' place into Vimage8bit
+            rcode = convertrgbtopal(235, vimage2, vimage3)
+
+            '' Create the output 1-bit image and convert from 8 to 1
+            '' Create an OutputVImage so that we can preserve the input data
+            If vimage.BuffWidth <> 0 Then freeimage(vimage)
+            rcode = allocimage(vimage, width, height, 1)
+            Nodither = 1
+            rcode = convert8bitto1bit(Nodither, vimage3, vimage)
+
+            ' free the vimage 24 and 8
+            If vimage3.BuffWidth <> 0 Then freeimage(vimage3)
+            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+        Catch ex As Exception
+            MessageBox.Show("Error.  Cannot create Vimage1.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Same 24-bit copy as the 1-bit path, but the palette conversion writes straight into vimage.
+    ''' Only vimage2 needs freeing.
+    ''' </summary>
+    Public Sub createvimage_8bit(ByVal pageimage As System.Drawing.Bitmap, ByVal deletebmp As Boolean)
+        Dim bmp As BitmapData
+        Dim memptr As Integer
+        Dim pptr As Integer
+        Dim rect As Rectangle
+        Dim i As Integer
+        Dim k As Integer
+        Dim t As Integer
+        Dim stride As Integer
+        Dim width As Integer
+        Dim height As Integer
+        Dim IntPtr1 As IntPtr
+
+        Try
+            width = pageimage.Width
+            height = pageimage.Height
+            rect = New Rectangle(0, 0, width, height)
+            bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+            pptr = bmp.Scan0.ToInt32()
+            ' For now, just assume there is only one plane.
+            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+            rcode = allocimage(vimage2, width, height, 24)
+            stride = bmp.Stride
+            memptr = vimage2.Ibuff
+            For i = 0 To height - 1
+                k = i * stride
+                ' This is where you would want to do the actual 
+                t = (height - i - 1) * vimage2.BuffWidth
+                ' processing of the input data.
+                CopyData(memptr + t, pptr + k, width * 3)
+            Next
+            pageimage.UnlockBits(bmp)
+
+            If deletebmp Then pageimage.Dispose()
+            IntPtr1 = Nothing
+            If vimage.BuffWidth <> 0 Then freeimage(vimage)
+            rcode = allocimage(vimage, width, height, 8)
+
+            ' Convert the RGB data of Vimage1 into pal color index and 
+            ' place into Vimage8bit
+            rcode = convertrgbtopal(235, vimage2, vimage)
+            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+        Catch ex As Exception
+            MessageBox.Show("Error.  Cannot create Vimage8.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Copies the page into vimage as 24-bit data with no conversion. Rows are flipped like the
+    ''' other copies.
+    ''' </summary>
+    Public Sub createvimage_24bit(ByVal pageimage As System.Drawing.Bitmap, ByVal deletebmp As Boolean)
+        Dim bmp As BitmapData
+        Dim memptr As Integer
+        Dim pptr As Integer
+        Dim rect As Rectangle
+        Dim i As Integer
+        Dim k As Integer
+        Dim t As Integer
+        Dim stride As Integer
+        Dim width As Integer
+        Dim height As Integer
+        Try
+
+            width = pageimage.Width
+            height = pageimage.Height
+            rect = New Rectangle(0, 0, width, height)
+            bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+            pptr = bmp.Scan0.ToInt32()
+            ' For now, just assume there is only one plane.
+            If vimage.BuffWidth <> 0 Then freeimage(vimage)
+            rcode = allocimage(vimage, width, height, 24)
+            stride = bmp.Stride
+            memptr = vimage.Ibuff
+            For i = 0 To height - 1
+                k = i * stride
+                ' This is where you would want to do the actual 
+                t = (height - i - 1) * vimage.BuffWidth
+                ' processing of the input data.
+                CopyData(memptr + t, pptr + k, width * 3)
+            Next
+            pageimage.UnlockBits(bmp)
+
+            If deletebmp Then pageimage.Dispose()
+        Catch ex As Exception
+            MessageBox.Show("Error.  Cannot create Vimage24.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+
+    Private Sub ButtonThumbnails2_Click(sender As System.Object, e As System.EventArgs)
+        showthumbnails()
+    End Sub
+
+    Private Sub ButtonThumbnails_Click(sender As System.Object, e As System.EventArgs)
+        showthumbnails()
+    End Sub
+
+
+    Private Sub OpenFileToolStripMenuItemMenuOpen_Click(sender As System.Object, e As System.EventArgs) Handles OpenFileToolStripMenuItem.Click
+        openfile()
+    End Sub
+
+    Private Sub SaveAsRangeOfPagesTIFFToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsRangeOfPagesTIFFToolStripMenuItem.Click
+
+        Dim frompage As Integer
+        Dim topage As Integer
+
+        frmPageRange = New FormFromToPage
+        frmPageRange.Label1.Text = "Please specify page range (1-" & ListBox1.Items.Count & ")."
+        ' Tag is cleared so that only a dialog that sets it to "OK" triggers a save. Closing it
+        ' any other way cancels.
+        frmPageRange.Tag = ""
+        frmPageRange.TextBoxFrom.Text = 1
+        frmPageRange.TextBoxTo.Text = ListBox1.Items.Count
+
+        frmPageRange.ShowDialog()
+        If frmPageRange.Tag = "OK" Then
+            ' The dialog uses 1-based page numbers and savepages takes 0-based indexes.
+            ' Non-numeric input gives Val = 0, so frompage becomes -1 and is rejected below.
+            frompage = Val(frmPageRange.TextBoxFrom.Text) - 1
+            topage = Val(frmPageRange.TextBoxTo.Text) - 1
+            If frompage < 0 Or topage > ListBox1.Items.Count - 1 Then
+                MessageBox.Show("Incorrect page range.", "Save File", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            If topage < frompage Then
+                MessageBox.Show("Incorrect page range.", "Save File", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            End If
+            savepages(frompage, topage)
+        End If
+    End Sub
+
+    Private Sub SaveAsAllPagesTIFFToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsAllPagesTIFFToolStripMenuItem.Click
+        savepages(0, ListBox1.Items.Count - 1)
+    End Sub
+
+End Class

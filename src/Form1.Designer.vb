@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ZoomInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZoomOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FirstPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PriorPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NextPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LastPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RegisterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButtonOpenFile As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonActual As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonWidth As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonFit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonZoomin As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonZoomout As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparatorPages As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabelPages As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripButtonPagesFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonPagesPrior As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonPagesNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonPagesLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonPagesSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents ToolStripStatusLabelSize As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabelPage As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabelName As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents NextPageToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreviousPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectAPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents ButtonMovePage As System.Windows.Forms.Button
+    Friend WithEvents ButtonExcludePage As System.Windows.Forms.Button
+    Friend WithEvents ButtonInsertPage As System.Windows.Forms.Button
+    Friend WithEvents ButtonInvert As System.Windows.Forms.Button
+    Friend WithEvents ButtonRotate As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuStripRotate As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem90 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem270 As System.Windows.Forms.ToolStripMenuItem
+End Class

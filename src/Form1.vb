@@ -1,0 +1,177 @@
+Imports System.Runtime.InteropServices.Marshal
+Imports Microsoft.VisualBasic
+Imports O2S.Components.PDFRender4NET
+Imports O2S.Components.PDF4NET
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
+Imports System.Threading
+Imports System.Security
+Imports System.Security.Permissions
+
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' Because these fields are WithEvents, assigning a different control to one moves every
+    ''' Handles-bound handler to the new instance and detaches the old one. Setting a field to
+    ''' Nothing detaches its handlers.
+    ''' </summary>
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Page1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Page2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Page3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Page4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Page5 As System.Windows.Forms.PictureBox
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBoxThumbnails As System.Windows.Forms.GroupBox
+    Friend WithEvents TextUtility As System.Windows.Forms.TextBox
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents marker2 As System.Windows.Forms.Label
+    Friend WithEvents VScrollBar3 As System.Windows.Forms.VScrollBar
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ButtonCloseThumbs As System.Windows.Forms.Button
+    Friend WithEvents SaveFileDialog2 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents OpenFileDialog5 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog3 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents LabelPage1 As System.Windows.Forms.Label
+    Friend WithEvents LabelPage2 As System.Windows.Forms.Label
+    Friend WithEvents LabelPage3 As System.Windows.Forms.Label
+    Friend WithEvents LabelPage4 As System.Windows.Forms.Label
+    Friend WithEvents LabelPage5 As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuConfirmCrop As System.Windows.Forms.ContextMenu
+    Friend WithEvents MenuItemAccept As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItemCancel As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveFileDialog4 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents SaveFileDialog5 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    ''' <summary>
+    ''' A Windows Forms timer raises Tick on the UI thread. Its handler may touch controls directly,
+    ''' but the form does not respond while that handler runs.
+    ''' </summary>
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents SaveFileDialog6 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PagesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveAsAllPagesTIFFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsRangeOfPagesTIFFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CloseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActualSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SizetoFitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SizetoWidthToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+
+
+#End Region
+
+#Region "Variables"
+
+    ''' <summary>
+    ''' Dim at class level declares Private fields. Integers start at 0, Booleans at False, and
+    ''' structures such as Point and Rectangle at all zeros, until they are assigned.
+    ''' </summary>
+    Dim xx, yy As Integer
+    ''' <summary>
+    ''' Point is a structure, so both fields start at (0, 0) and copying one copies its value.
+    ''' Changing a copy leaves the field unchanged.
+    ''' </summary>
+    Dim endpoint, startpoint As Point
+    Dim rect As Rectangle
+    Dim lastMousex, lastMouseY As Integer
+    Dim result As Integer
+    Dim rez_x, rez_y As Single
+    Dim nrpages As Integer
+    Dim currentpage As Integer
+    Dim currentlistitem As Integer
+    ''' <summary>
+    ''' String fields start as Nothing. Calling a member such as Length or Substring on one before
+    ''' it is assigned throws NullReferenceException.
+    ''' </summary>
+    Dim currentfile As String
+    ''' <summary>
+    ''' Image.GetFrameCount and Image.SelectActiveFrame take a FrameDimension to say which set of
+    ''' frames to count or select. This field stays Nothing until it is set.
+    ''' </summary>
+    Dim oFDimension As System.Drawing.Imaging.FrameDimension
+    Dim img_w, img_h As Integer
+    ''' <summary>
+    ''' A Single that has not been assigned is 0, and dividing by it gives Infinity or NaN instead
+    ''' of throwing. For example, 100 / 0.0F is Infinity, so a zero scale here shows up as a bad
+    ''' size rather than an error.
+    ''' </summary>
+    Dim displayscale As Single
+    Dim ww, hh As Integer
+    ''' <summary>
+    ''' A ListBox created in code is not visible unless it is added to a Controls collection, but
+    ''' its Items collection can still be used as a list. Until New is called the field is Nothing.
+    ''' </summary>
+    Dim ListNextPrior As ListBox
+    Dim ListRecentFiles As ListBox
+    Dim currentnextprior As Integer
+    Dim appname As String
+    Dim currentthumb As Integer
+    Dim screenwidth, screenheight As Integer
+    Dim recentfile_off As Integer
+    Dim lastdir As String
+    Dim markertop1, markertop2 As Integer
+    Dim mainformactive As Boolean
+    Dim sourcefile As String
+    Dim lastwindowsize As Size
+    Dim thumbnails_on As Boolean
+    Dim regcode As String
+    ''' <summary>
+    ''' A Bitmap holds unmanaged GDI+ memory until Dispose is called. Pointing this field at a new
+    ''' Bitmap without disposing the old one leaves that memory to the finalizer.
+    ''' </summary>
+    Dim pageimage As Bitmap
+    Dim licensecode As String
+    Dim tempfolder As String
+    Dim highestpage As Integer
+    ''' <summary>
+    ''' Each of these three Bitmaps owns its own GDI+ memory, so each must be disposed separately
+    ''' when it is replaced.
+    ''' </summary>
+    Dim watermarkbmp, watermarkbmp_transp, watermarkbmpsolid As Bitmap
+    Dim watermarktext As String
+    ''' <summary>
+    ''' These form fields are Nothing until an instance is created. A form opened with Show is
+    ''' disposed when it is closed, so IsDisposed must be checked before reusing it. A form opened
+    ''' with ShowDialog is not disposed on close.
+    ''' </summary>
+    Dim frmannotation As FormAnnotation
+    Dim frmsave As FormSave
+    Dim frmWatermark As FormWatermark
+    Dim frmdisappearing As FormDisappearing
+    Dim frmFormat As FormFormat
+    Dim frmPagesMove As FormPagesMove
+    Dim frmPages As FormPages
+    Dim frmPageRange As FormFromToPage
+    Dim frmOpenPDF As FormOpenPDF
+    Dim frmPDF As FormPDF
+    Dim bordersize As Integer
+    Dim header As Integer
+    Dim pdfcolor As Integer
+    Dim pdfresolution As Integer
+    Dim printcopies As Integer
+    Dim printfrompage As Integer
+    Dim printtopage As Integer
+    Dim autoincrementcounter As Integer
+    Dim nothumbnails As Boolean
+#End Region
+End Class
