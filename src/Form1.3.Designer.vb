@@ -38,5 +38,5 @@ Partial Class Form1
     Friend WithEvents LabelStop As System.Windows.Forms.Label
     Friend WithEvents AppendFilesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents LinkLabelCDPrintExpress As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelLorlaTra As System.Windows.Forms.LinkLabel
 End Class

@@ -231,8 +231,8 @@ Partial Public Class Form1
 
     Public Sub createvimage()
         Dim bmp As BitmapData
-        Dim memptr As Integer
-        Dim pptr As Integer
+        Dim memptr As IntPtr
+        Dim pptr As IntPtr
         Dim rect As Rectangle
         Dim i As Integer
         Dim k As Integer
@@ -249,7 +249,7 @@ Partial Public Class Form1
             If pageimage.PixelFormat = PixelFormat.Format1bppIndexed Then
                 bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format1bppIndexed)
                 ' Get the pointer to the first row of the image data.
-                pptr = bmp.Scan0.ToInt32()
+                pptr = bmp.Scan0
                 ' For now, just assume there is only one plane.
                 If vimage.BuffWidth <> 0 Then freeimage(vimage)
                 ' Any previous buffer is freed first; a BuffWidth of 0 means none is allocated.
@@ -270,7 +270,7 @@ Partial Public Class Form1
                 Next
             ElseIf pageimage.PixelFormat = PixelFormat.Format8bppIndexed Then
                 bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format8bppIndexed)
-                pptr = bmp.Scan0.ToInt32()
+                pptr = bmp.Scan0
                 ' For now, just assume there is only one plane.
                 If vimage.BuffWidth <> 0 Then freeimage(vimage)
                 rcode = allocimage(vimage, width, height, 8)
@@ -287,7 +287,7 @@ Partial Public Class Form1
 
                 bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
                 ' Get the pointer to the first row of the image data.
-                pptr = bmp.Scan0.ToInt32()
+                pptr = bmp.Scan0
                 ' For now, just assume there is only one plane.
                 If vimage.BuffWidth <> 0 Then freeimage(vimage)
                 rcode = allocimage(vimage, width, height, 24)
@@ -313,8 +313,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub createvimage_1bit(ByVal pageimage As System.Drawing.Bitmap, ByVal deletebmp As Boolean)
         Dim bmp As BitmapData
-        Dim memptr As Integer
-        Dim pptr As Integer
+        Dim memptr As IntPtr
+        Dim pptr As IntPtr
         Dim rect As Rectangle
         Dim i As Integer
         Dim k As Integer
@@ -332,7 +332,7 @@ Partial Public Class Form1
             height = pageimage.Height
             rect = New Rectangle(0, 0, width, height)
             bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
-            pptr = bmp.Scan0.ToInt32()
+            pptr = bmp.Scan0
             ' For now, just assume there is only one plane.
             If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
             rcode = allocimage(vimage2, width, height, 24)
@@ -382,8 +382,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub createvimage_8bit(ByVal pageimage As System.Drawing.Bitmap, ByVal deletebmp As Boolean)
         Dim bmp As BitmapData
-        Dim memptr As Integer
-        Dim pptr As Integer
+        Dim memptr As IntPtr
+        Dim pptr As IntPtr
         Dim rect As Rectangle
         Dim i As Integer
         Dim k As Integer
@@ -398,7 +398,7 @@ Partial Public Class Form1
             height = pageimage.Height
             rect = New Rectangle(0, 0, width, height)
             bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
-            pptr = bmp.Scan0.ToInt32()
+            pptr = bmp.Scan0
             ' For now, just assume there is only one plane.
             If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
             rcode = allocimage(vimage2, width, height, 24)
@@ -434,8 +434,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub createvimage_24bit(ByVal pageimage As System.Drawing.Bitmap, ByVal deletebmp As Boolean)
         Dim bmp As BitmapData
-        Dim memptr As Integer
-        Dim pptr As Integer
+        Dim memptr As IntPtr
+        Dim pptr As IntPtr
         Dim rect As Rectangle
         Dim i As Integer
         Dim k As Integer
@@ -449,7 +449,7 @@ Partial Public Class Form1
             height = pageimage.Height
             rect = New Rectangle(0, 0, width, height)
             bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
-            pptr = bmp.Scan0.ToInt32()
+            pptr = bmp.Scan0
             ' For now, just assume there is only one plane.
             If vimage.BuffWidth <> 0 Then freeimage(vimage)
             rcode = allocimage(vimage, width, height, 24)
@@ -517,6 +517,139 @@ Partial Public Class Form1
 
     Private Sub SaveAsAllPagesTIFFToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsAllPagesTIFFToolStripMenuItem.Click
         savepages(0, ListBox1.Items.Count - 1)
+    End Sub
+
+    ''' <summary>
+    ''' Opens sourcefile: lists its pages in ListBox1, drops the pages and edits of the file open
+    ''' before, and shows the first page. A file that cannot be read as a TIFF leaves what was
+    ''' open as it was.
+    ''' </summary>
+    Private Function openfile2() As Integer
+        Dim totalpages As Integer
+        Dim pagearray(0) As Integer
+        Dim i As Integer
+        Try
+            rcode = tiffgetpageinfo(sourcefile, totalpages, pagearray(0), 0)
+            If rcode <> 0 Or totalpages < 1 Then
+                MessageBox.Show(sourcefile & " cannot be opened as a TIFF file.", "Open File", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                sourcefile = currentfile
+                Return -1
+            End If
+            For Each filetodelete As String In System.IO.Directory.GetFiles(tempfolder, "page*.tif")
+                System.IO.File.Delete(filetodelete)
+            Next
+            Array.Clear(thumbs, 0, thumbs.Length)
+            Array.Clear(props, 0, props.Length)
+            ListBox1.Items.Clear()
+            For i = 0 To totalpages - 1
+                ListBox1.Items.Add(i)
+            Next
+            nrpages = totalpages
+            highestpage = totalpages - 1
+            currentfile = sourcefile
+            pagechanged = False
+            VScrollBar3.Value = 0
+            PictureBox2.Enabled = True
+            PanelOptions.Enabled = True
+            EditToolStripMenuItem.Enabled = True
+            ViewToolStripMenuItem.Enabled = True
+            PagesToolStripMenuItem.Enabled = True
+            ToolStripButtonSaveFile.Enabled = True
+            ToolStripButtonActual.Enabled = True
+            ToolStripButtonWidth.Enabled = True
+            ToolStripButtonFit.Enabled = True
+            ToolStripButtonZoomin.Enabled = True
+            ToolStripButtonZoomout.Enabled = True
+            openpage(0, True)
+            If thumbsenabled Then createthumbnails(0)
+            Return 0
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Open File", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return -1
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Writes the pages at display positions frompage to topage, edited pages as edited, each
+    ''' with its own resolution and compression, to a TIFF file the user names. Demo mode adds
+    ''' the DEMO page last.
+    ''' </summary>
+    Private Sub savepages(ByVal frompage As Integer, ByVal topage As Integer)
+        Dim target As String
+        Dim tempfile As String = tempfolder & "save.tif"
+        Dim shownpage As Integer = currentpage
+        Dim p As Integer
+        If lastrect2 >= 0 Then
+            checkredactionstatus()
+            Exit Sub
+        End If
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.Title = "Save File"
+        SaveFileDialog1.Filter = "TIFF Files (*.tif)|*.tif"
+        SaveFileDialog1.DefaultExt = "tif"
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        target = SaveFileDialog1.FileName
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            ' The pages are read from the open file while they are written, so the new file is
+            ' built in the temp folder and copied over the target at the end.
+            If System.IO.File.Exists(tempfile) Then System.IO.File.Delete(tempfile)
+            For i As Integer = frompage To topage
+                p = ListBox1.Items(i)
+                openpage(i, False)
+                tiffsetxyresolution(props(p).resx, props(p).resy, 2)
+                rcode = savetifpage(tempfile, vimage, props(p).tiffcompression, i - frompage)
+                If rcode <> 0 Then Throw New Exception("Error saving page " & (i + 1) & ".  " & rcode)
+            Next
+            If demoversion Then
+                tiffsetxyresolution(200, 200, 2)
+                rcode = savetifpage(tempfile, vimage_demo, 4, topage - frompage + 1)
+            End If
+            System.IO.File.Copy(tempfile, target, True)
+            System.IO.File.Delete(tempfile)
+            If frompage = 0 And topage = ListBox1.Items.Count - 1 Then pagechanged = False
+            Me.Cursor = Cursors.Default
+            ' Saved over the open file: the saved file is the one open now.
+            If System.IO.Path.GetFullPath(target) = System.IO.Path.GetFullPath(sourcefile) Then
+                openfile2()
+            Else
+                openpage(shownpage, True)
+            End If
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "Save File", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            openpage(shownpage, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Builds the DEMO page that demo mode adds after the pages of every saved file: a 1-bit
+    ''' letter page at 200 dpi, kept in vimage_demo.
+    ''' </summary>
+    Private Sub createdemopage()
+        Try
+            Dim demo As New Bitmap(1700, 2200, PixelFormat.Format24bppRgb)
+            Dim g As Graphics = Graphics.FromImage(demo)
+            Dim centred As New StringFormat
+            centred.Alignment = StringAlignment.Center
+            centred.LineAlignment = StringAlignment.Center
+            g.Clear(Color.White)
+            g.DrawString("DEMO", New Font(FontFamily.GenericSansSerif, 360, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, New RectangleF(0, 0, 1700, 2200), centred)
+            g.Dispose()
+            createvimage_1bit(demo, True)
+            ' The page moves to vimage_demo, so that loading pages into vimage leaves it alone.
+            vimage_demo = vimage
+            vimage = New imgdes
+        Catch ex As Exception
+            MessageBox.Show("Error creating the DEMO page.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Redactions drawn but not yet accepted must be accepted or undone before other work.
+    ''' </summary>
+    Private Sub checkredactionstatus()
+        MessageBox.Show("You have pending redactions.  Please accept or undo them first (Redaction button).", "Redactions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
 End Class

@@ -15,7 +15,7 @@ Structure TiffData
     Dim vbitcount As Integer
 End Structure
 Structure imgdes
-    Dim ibuff As Integer
+    Dim ibuff As IntPtr
     Dim stx As Integer
     Dim sty As Integer
     Dim endx As Integer
@@ -25,7 +25,7 @@ Structure imgdes
     Dim colors As Integer
     Dim imgtype As Integer
     Dim bmh As Integer
-    Dim hBitmap As Integer
+    Dim hBitmap As IntPtr
 End Structure
 Structure TiffDataEx
     Dim ByteOrder As Integer
@@ -69,7 +69,7 @@ Public vimage3 As imgdes
 
 Public vimage_demo As imgdes
 
-Declare Sub CopyData Lib "kernel32" Alias "RtlMoveMemory" (ByVal des As Integer, ByVal src As Integer, ByVal cnt As Integer)
+Declare Sub CopyData Lib "kernel32" Alias "RtlMoveMemory" (ByVal des As IntPtr, ByVal src As IntPtr, ByVal cnt As Integer)
 Declare Function blur Lib "Tifftek2.dll" ( ByRef srcimg As imgdes, ByRef resimg As imgdes) As Integer
 Declare Function savetif Lib "Tifftek2.dll" (filename As String, ByRef srcimg As imgdes, ByVal cmp As Integer) As Integer
 Declare Function rotate90 Lib "tifftek2.DLL" (ByVal direction As Integer, ByRef srcimg As imgdes, ByRef resimg As imgdes) As Integer

@@ -1,0 +1,6 @@
+''' <summary>
+''' A plain form, so far named only as the type of a Form1 field.
+''' </summary>
+Public Class FormAnnotation
+    Inherits System.Windows.Forms.Form
+End Class
