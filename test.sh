@@ -26,7 +26,7 @@ home=$(mktemp -d)
 trap 'kill $wm $xvfb 2>/dev/null; rm -rf "$home"' EXIT
 export HOME="$home" XDG_CONFIG_HOME="$home/.config" MONO_IOMAP=all
 set +e
-mono "$runner" tests/bin/Release/net48/TIFFFixIT.Tests.dll -parallel none -noshadow | tee "$home/out.txt"
+mono "$runner" tests/bin/Release/net48/TIFFFixIT.Tests.dll -parallel none -noshadow -noappdomain | tee "$home/out.txt"
 status=${PIPESTATUS[0]}
 grep 'Total:' "$home/out.txt" | sed -E 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+), Skipped: ([0-9]+).*/\1 \2 \3 \4/' |
     while read -r total errors failed skipped; do

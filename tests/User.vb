@@ -13,6 +13,7 @@ Public Class User
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly answers As New Queue(Of Tuple(Of String, String, Action(Of Form)))
     Private ReadOnly unexpected As New Dictionary(Of Form, Date)
+    Private Shared ReadOnly shown As New List(Of Form)
     Private WithEvents Timer1 As New Timer With {.Interval = 100}
 
     ''' <summary>Starts the program, answering its demo notice.</summary>
@@ -89,27 +90,37 @@ Public Class User
         ' The window on top: the last modal one still showing.
         Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(w) w.Modal AndAlso w.Visible)
         If f Is Nothing Then Exit Sub
+        ' Mono's finalizer of a dialog lays out the form that owned it from the finalizer thread,
+        ' which fails there and ends the test run: the dialogs are kept until the run ends.
+        If Not shown.Contains(f) Then shown.Add(f)
         If answers.Count > 0 AndAlso f.Text = answers.Peek().Item1 Then
             Dim a = answers.Dequeue()
             Seen.Add(a.Item1)
             If a.Item3 IsNot Nothing Then a.Item3.Invoke(f)
-            CType(All(f).First(Function(c) TypeOf c Is Button AndAlso c.Text = a.Item2), Button).PerformClick()
+            Press(CType(All(f).First(Function(c) TypeOf c Is Button AndAlso c.Text = a.Item2), Button))
             Exit Sub
         End If
-        ' A window nobody expected is noted and closed, so that the test fails instead of waiting
+        ' A window nobody expected is noted and cancelled, so that the test fails instead of waiting
         ' for ever.
         If Not unexpected.ContainsKey(f) Then unexpected(f) = Now
         If Now > unexpected(f).AddSeconds(3) Then
             Dim message As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Seen.Add("unexpected " & f.Text & If(message Is Nothing, "", ": " & CStr(message.GetValue(f))))
-            f.Close()
+            Press(All(f).OfType(Of Button)().OrderBy(Function(b) If(b.Text = "Cancel" Or b.Text = "No", 0, 1)).First())
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Clicks once this tick has ended: a click that opens another window would otherwise wait
+    ''' inside the tick, and the timer would not tick again to answer it.
+    ''' </summary>
+    Private Shared Sub Press(ByVal button As Button)
+        button.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Timer1.Stop()
         Form.Close()
-        Form.Dispose()
         Application.DoEvents()
     End Sub
 End Class
