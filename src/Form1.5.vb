@@ -515,7 +515,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub SaveAsAllPagesTIFFToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsAllPagesTIFFToolStripMenuItem.Click
+    Private Sub SaveAsAllPagesTIFFToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsAllPagesTIFFToolStripMenuItem.Click, SaveAsToolStripMenuItemAlt.Click, ToolStripButtonSaveFile.Click
         savepages(0, ListBox1.Items.Count - 1)
     End Sub
 
@@ -650,6 +650,117 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub checkredactionstatus()
         MessageBox.Show("You have pending redactions.  Please accept or undo them first (Redaction button).", "Redactions", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    End Sub
+
+    Private Sub ActualSize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActualSizeToolStripMenuItem.Click, ToolStripButtonActual.Click
+        size2actual()
+    End Sub
+
+    Private Sub SizetoFit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SizetoFitToolStripMenuItem.Click, ToolStripButtonFit.Click
+        size2fit()
+    End Sub
+
+    Private Sub SizetoWidth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SizetoWidthToolStripMenuItem.Click, ToolStripButtonWidth.Click
+        size2width()
+    End Sub
+
+    Private Sub ZoomIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomInToolStripMenuItem.Click, ToolStripButtonZoomin.Click
+        zoom(1)
+    End Sub
+
+    Private Sub ZoomOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomOutToolStripMenuItem.Click, ToolStripButtonZoomout.Click
+        zoom(0)
+    End Sub
+
+    Private Sub FirstPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstPageToolStripMenuItem.Click, ToolStripButtonPagesFirst.Click
+        openpage(0, True)
+    End Sub
+
+    Private Sub PriorPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PriorPageToolStripMenuItem.Click, ToolStripButtonPagesPrior.Click, PreviousPageToolStripMenuItem.Click
+        openpage(currentpage - 1, True)
+    End Sub
+
+    Private Sub NextPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextPageToolStripMenuItem.Click, ToolStripButtonPagesNext.Click, NextPageToolStripMenuItem1.Click
+        openpage(currentpage + 1, True)
+    End Sub
+
+    Private Sub LastPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LastPageToolStripMenuItem.Click, ToolStripButtonPagesLast.Click
+        openpage(ListBox1.Items.Count - 1, True)
+    End Sub
+
+    Private Sub SelectPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectPageToolStripMenuItem.Click, ToolStripButtonPagesSelect.Click, SelectAPageToolStripMenuItem.Click
+        frmPages = New FormPages
+        frmPages.Label1.Text = "Please specify a page (1-" & ListBox1.Items.Count & ")."
+        frmPages.TextBoxPage.Text = currentpage + 1
+        frmPages.ShowDialog()
+        ' openpage beeps on a page out of range and leaves the current page.
+        If frmPages.Tag = "OK" Then openpage(Val(frmPages.TextBoxPage.Text) - 1, True)
+    End Sub
+
+    Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
+        openpage(ListBox1.SelectedIndex, True)
+    End Sub
+
+    Private Sub Page1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Page1.MouseDown, Page2.MouseDown, Page3.MouseDown, Page4.MouseDown, Page5.MouseDown
+        If e.Button = Windows.Forms.MouseButtons.Right Then
+            openpage(VScrollBar3.Value + CInt(sender.Tag) - 1, True)
+            ContextMenuStripThumbnails.Show(sender, e.Location)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The picture sits in the scrolling Panel1: a click gives the panel the focus, so that the
+    ''' mouse wheel and keys scroll the page.
+    ''' </summary>
+    Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
+        Panel1.Focus()
+    End Sub
+
+    Private Sub ToolStripButtonOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonOpenFile.Click
+        openfile()
+    End Sub
+
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
+        If lastrect2 >= 0 Then checkredactionstatus()
+    End Sub
+
+    Private Sub FileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileToolStripMenuItem.Click
+        Dim fileopen As Boolean = ListBox1.Items.Count > 0
+        SaveAsToolStripMenuItem.Enabled = fileopen
+        SaveAsToolStripMenuItemAlt.Enabled = fileopen
+        PrintToolStripMenuItemA.Enabled = fileopen
+        PrintToolStripMenuItemB.Enabled = fileopen
+        TIFF2PDFToolStripMenuItem.Enabled = fileopen
+    End Sub
+
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
+        closeapplication()
+        Me.Close()
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
+        MessageBox.Show(Me.Text & vbCrLf & "Version " & Application.ProductVersion, "About " & appname, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
+        Dim s As String = "Open a TIFF file with File > Open File.  The pages show one at a time, with thumbnails on the left; the View and Pages menus and the toolbar change the display and the page."
+        s = s & vbCrLf & vbCrLf & "The buttons beside the page and the Edit menu change the current page.  Restore Page drops the changes made to it."
+        s = s & vbCrLf & vbCrLf & "File > Save As writes all pages, or a range of pages, to a TIFF file, edited pages as edited."
+        MessageBox.Show(s, "Help", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>
+    ''' Only a code that checklicense accepts is stored, and it turns demo mode off.
+    ''' </summary>
+    Private Sub RegisterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterToolStripMenuItem.Click
+        Dim code As String = InputBox("Please enter your license code.", "Register")
+        If code = "" Then Exit Sub
+        licensecode = code
+        checklicense()
+        If demoversion = False Then
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Daldanor Inc\TIFF FixIT").SetValue("Lic", licensecode)
+            RegisterToolStripMenuItem.Enabled = False
+        End If
     End Sub
 
 End Class

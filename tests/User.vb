@@ -77,7 +77,7 @@ Public Class User
         End Set
     End Property
 
-    Private Shared Function All(ByVal c As Control) As List(Of Control)
+    Public Shared Function All(ByVal c As Control) As List(Of Control)
         Dim list As New List(Of Control)
         For Each child As Control In c.Controls
             list.Add(child)
