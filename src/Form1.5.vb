@@ -544,7 +544,6 @@ Partial Public Class Form1
             For i = 0 To totalpages - 1
                 ListBox1.Items.Add(i)
             Next
-            nrpages = totalpages
             highestpage = totalpages - 1
             currentfile = sourcefile
             pagechanged = False

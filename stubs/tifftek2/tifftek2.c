@@ -6,7 +6,8 @@
  * An image (imgdes) keeps its rows bottom-up at ibuff, buffwidth bytes a row, as the program's
  * createvimage* write them: 1 bit (palette index 0 black, 1 white), 8 bit with a palette, or
  * 24 bit as B,G,R. A small header before ibuff holds the size and palette, and hBitmap is a
- * top-down GpBitmap copy (32-bit for 24-bit images) refreshed after each call that writes an image.
+ * top-down GpBitmap copy (32-bit for 24-bit images) refreshed after each call that writes an
+ * image.
  * Compression codes are the TIFF Compression tag's: 1 none, 3 G3, 4 G4, 5 LZW, 32773 PackBits.
  * File names may arrive with backslashes; they are read as slashes.
  */
