@@ -186,13 +186,16 @@ Partial Public Class Form1
                 If thumbs(pagenum) Is Nothing Then
                     If img2 IsNot Nothing Then img2.Dispose()
                     If vimage2.buffwidth Then freeimage(vimage2)
+                    ' An edited or inserted page is read from its temp file, as openpage does.
+                    Dim pagefile As String = sourcefile, pageindex As Integer = pagenum
+                    If IO.File.Exists(tempfolder & "page" & pagenum & ".tif") Then pagefile = tempfolder & "page" & pagenum & ".tif" : pageindex = 0
                     'get info about the page
-                    rcode = tiffinfopagebyindexex(sourcefile, lpvtd, pagenum)
+                    rcode = tiffinfopagebyindexex(pagefile, lpvtd, pageindex)
                     w1 = lpvtd.width : h1 = lpvtd.length : btcnt = lpvtd.vbitcount
                     'get the dpi for the selected page
-                    tiffgetxyresolutionpagebyindex(sourcefile, dpiH, dpiV, rez, pagenum)
+                    tiffgetxyresolutionpagebyindex(pagefile, dpiH, dpiV, rez, pageindex)
                     rcode = allocimage(vimage2, w1, h1, btcnt)
-                    rcode = loadtifpagebyindex(sourcefile, vimage2, pagenum)
+                    rcode = loadtifpagebyindex(pagefile, vimage2, pageindex)
                     img2 = Bitmap.FromHbitmap(vimage2.hBitmap)
                     ' Pages wider than 480 pixels are first redrawn smaller by a whole-number
                     ' factor (rat2 is Int32). For example, 2550 / 480 = 5.31 rounds to 5, giving a

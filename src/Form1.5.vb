@@ -762,4 +762,284 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Reads page index of file into props(p), as openpage does for a source page.
+    ''' </summary>
+    Private Sub readprops(ByVal file As String, ByVal index As Integer, ByVal p As Integer)
+        Dim info As TiffDataEx
+        Dim rez As Integer
+        rcode = tiffinfopagebyindexex(file, info, index)
+        props(p).color = info.vbitcount
+        props(p).tiffcompression = info.comp
+        props(p).fillorder = info.fillorder
+        props(p).multistrip = info.rowsperstrip < info.length / 2
+        props(p).imagewidth = info.width
+        props(p).imageheight = info.length
+        tiffgetxyresolutionpagebyindex(file, props(p).resx, props(p).resy, rez, index)
+    End Sub
+
+    ''' <summary>
+    ''' Keeps vimage as the current page's edit: the page's temp file, which openpage then shows,
+    ''' its size and depth in props, a new thumbnail, and the file marked changed.
+    ''' </summary>
+    Private Sub keeppage()
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim tfile As String = tempfolder & "page" & p & ".tif"
+        Dim info As TiffDataEx
+        tiffsetxyresolution(props(p).resx, props(p).resy, 2)
+        rcode = savetifpage(tfile, vimage, 1, 0)
+        If rcode <> 0 Then Throw New Exception("Error keeping the changed page.  " & rcode)
+        rcode = tiffinfopagebyindexex(tfile, info, 0)
+        props(p).color = info.vbitcount
+        props(p).imagewidth = info.width
+        props(p).imageheight = info.length
+        thumbs(p) = Nothing
+        pagechanged = True
+        showpages(currentpage)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the page at a display position and builds the thumbnails again, after pages
+    ''' changed, moved, came in or went out.
+    ''' </summary>
+    Private Sub showpages(ByVal position As Integer)
+        openpage(position, True)
+        If thumbsenabled Then createthumbnails(VScrollBar3.Value + 1)
+    End Sub
+
+    ''' <summary>
+    ''' Replaces vimage with vimage2, the result of an operation that makes a new image.
+    ''' </summary>
+    Private Sub takevimage2()
+        If rcode <> 0 Then Throw New Exception("Error changing the page.  " & rcode)
+        freeimage(vimage)
+        vimage = vimage2
+        vimage2 = New imgdes
+    End Sub
+
+    Private Sub ButtonInsertPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonInsertPage.Click, InsertPageToolStripMenuItem.Click
+        Dim file As String
+        Dim totalpages As Integer
+        Dim pagearray(0) As Integer
+        Dim index As Integer = 0
+        Dim p As Integer
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.Title = "Insert Page"
+        OpenFileDialog1.Filter = "TIFF Files (*.tif)|*.tif|All Files (*.*)|*.*"
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        file = OpenFileDialog1.FileName
+        Try
+            rcode = tiffgetpageinfo(file, totalpages, pagearray(0), 0)
+            If rcode <> 0 Or totalpages < 1 Then
+                MessageBox.Show(file & " cannot be opened as a TIFF file.", "Insert Page", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+            If totalpages > 1 Then
+                frmPages = New FormPages
+                frmPages.Label1.Text = "Please specify the page to insert (1-" & totalpages & ")."
+                frmPages.TextBoxPage.Text = 1
+                frmPages.ShowDialog()
+                If frmPages.Tag <> "OK" Then Exit Sub
+                index = Val(frmPages.TextBoxPage.Text) - 1
+                If index < 0 Or index > totalpages - 1 Then
+                    MessageBox.Show("Incorrect page number.", "Insert Page", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End If
+            End If
+            ' The new page takes an index after every source page and every page inserted before.
+            ' Its copy as inserted is what Restore goes back to.
+            p = highestpage + 1
+            readprops(file, index, p)
+            If vimage.buffwidth <> 0 Then freeimage(vimage)
+            rcode = allocimage(vimage, props(p).imagewidth, props(p).imageheight, props(p).color)
+            rcode = loadtifpagebyindex(file, vimage, index)
+            tiffsetxyresolution(props(p).resx, props(p).resy, 2)
+            If rcode = 0 Then rcode = savetifpage(tempfolder & "page" & p & "_inserted.tif", vimage, 1, 0)
+            If rcode <> 0 Then Throw New Exception("Error inserting the page.  " & rcode)
+            IO.File.Copy(tempfolder & "page" & p & "_inserted.tif", tempfolder & "page" & p & ".tif", True)
+            highestpage = p
+            thumbs(p) = Nothing
+            ListBox1.Items.Insert(currentpage, p)
+            pagechanged = True
+            showpages(currentpage)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Insert Page", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            openpage(currentpage, True)
+        End Try
+    End Sub
+
+    Private Sub ButtonMovePage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMovePage.Click, MovePageToolStripMenuItem.Click, ToolStripMenuItemMovePage.Click
+        Dim position As Integer
+        Dim p As Integer = ListBox1.Items(currentpage)
+        frmPagesMove = New FormPagesMove
+        frmPagesMove.Label1.Text = "Move page " & (currentpage + 1) & " to position (1-" & ListBox1.Items.Count & ")."
+        frmPagesMove.TextBoxPage.Text = currentpage + 1
+        frmPagesMove.ShowDialog()
+        If frmPagesMove.Tag <> "OK" Then Exit Sub
+        position = Val(frmPagesMove.TextBoxPage.Text) - 1
+        If position < 0 Or position > ListBox1.Items.Count - 1 Then
+            MessageBox.Show("Incorrect page position.", "Move Page", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        ListBox1.Items.RemoveAt(currentpage)
+        ListBox1.Items.Insert(position, p)
+        pagechanged = True
+        showpages(position)
+    End Sub
+
+    Private Sub ButtonExcludePage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonExcludePage.Click, ExcludePageToolStripMenuItem.Click, ToolStripMenuItemExcludePage.Click
+        If ListBox1.Items.Count < 2 Then
+            MessageBox.Show("The last remaining page cannot be excluded.", "Exclude Page", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        ' CTRL held skips the confirmation, as the button's tooltip says.
+        If (Control.ModifierKeys And Keys.Control) = 0 Then
+            If MessageBox.Show("Exclude page " & (currentpage + 1) & " from the document?", "Exclude Page", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+        End If
+        ListBox1.Items.RemoveAt(currentpage)
+        pagechanged = True
+        showpages(Math.Min(currentpage, ListBox1.Items.Count - 1))
+    End Sub
+
+    Private Sub ButtonRotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRotate.Click
+        ContextMenuStripRotate.Show(ButtonRotate, New Point(ButtonRotate.Width, 0))
+    End Sub
+
+    Private Sub Clockwise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClockwiseToolStripMenuItem.Click, ToolStripMenuItem90.Click
+        rotatepage(90)
+    End Sub
+
+    Private Sub CounterClockwise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CounterClockwiseToolStripMenuItem.Click, ToolStripMenuItem270.Click
+        rotatepage(270)
+    End Sub
+
+    Private Sub Upside_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpsideToolStripMenuItem.Click, ToolStripMenuItem180.Click
+        rotatepage(180)
+    End Sub
+
+    ''' <summary>
+    ''' Turns the current page clockwise by 90, 180 or 270 degrees.
+    ''' </summary>
+    Private Sub rotatepage(ByVal degrees As Integer)
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim resx As Integer = props(p).resx
+        Try
+            If degrees = 270 Then
+                rcode = rotate90(1, vimage, vimage2) : takevimage2()
+            Else
+                For turn As Integer = 90 To degrees Step 90
+                    rcode = rotate90(0, vimage, vimage2) : takevimage2()
+                Next
+            End If
+            ' A quarter turn swaps the two resolutions.
+            If degrees <> 180 Then
+                props(p).resx = props(p).resy
+                props(p).resy = resx
+            End If
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Rotate", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            openpage(currentpage, True)
+        End Try
+    End Sub
+
+    Private Sub ButtonInvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonInvert.Click, InvertPageToolStripMenuItem.Click
+        Try
+            rcode = negative(vimage, vimage)
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Invert Page", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Drops the current page's edits: an inserted page goes back to its copy as inserted, any
+    ''' other page to its source.
+    ''' </summary>
+    Private Sub ButtonRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRestore.Click, RestorePageToolStripMenuItem.Click
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim tfile As String = tempfolder & "page" & p & ".tif"
+        Dim inserted As String = tempfolder & "page" & p & "_inserted.tif"
+        Try
+            If IO.File.Exists(inserted) Then
+                IO.File.Copy(inserted, tfile, True)
+                readprops(inserted, 0, p)
+            Else
+                IO.File.Delete(tfile)
+                readprops(sourcefile, p, p)
+            End If
+            thumbs(p) = Nothing
+            showpages(currentpage)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Restore Page", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ' The compressions the page writer offers, by name and TIFF compression code.
+    Private ReadOnly compressionnames As String() = {"None", "LZW", "PackBits", "CCITT G3", "CCITT G4"}
+    Private ReadOnly compressioncodes As Integer() = {1, 5, 32773, 3, 4}
+
+    Private Sub ButtonFormat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFormat.Click, FormattingToolStripMenuItem.Click
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim resx As Integer = props(p).resx
+        Dim resy As Integer = props(p).resy
+        Dim color As Integer
+        Dim resample As Boolean
+        Dim named As Integer = Array.IndexOf(compressioncodes, props(p).tiffcompression)
+        frmFormat = New FormFormat
+        With frmFormat
+            If resx = resy Then .TextBoxResXY.Text = resx
+            .TextBoxResX.Text = resx
+            .TextBoxResY.Text = resy
+            .TextBoxColors.Text = props(p).color
+            .TextBoxCompression.Text = If(named < 0, CStr(props(p).tiffcompression), compressionnames(named))
+            .ComboBoxColorsNew.Items.AddRange(New String() {"1", "8", "24"})
+            .ComboBoxColorsNew.SelectedItem = CStr(props(p).color)
+            If named >= 0 Then .ComboBoxCompressionNew.SelectedItem = compressionnames(named)
+            .CheckBoxFillorder.Checked = props(p).fillorder = 2
+            .CheckBoxMultistrip.Checked = props(p).multistrip
+            .ShowDialog()
+            If .Tag <> "OK" Then Exit Sub
+            ' A new resolution for both directions comes first; else each direction's own.
+            If Val(.TextBoxResXYnew.Text) > 0 Then
+                resx = Val(.TextBoxResXYnew.Text)
+                resy = resx
+                resample = .CheckBoxResampleXY.Checked
+            Else
+                If Val(.TextBoxResXnew.Text) > 0 Then resx = Val(.TextBoxResXnew.Text)
+                If Val(.TextBoxResYnew.Text) > 0 Then resy = Val(.TextBoxResYnew.Text)
+                resample = .CheckBoxResampleXandY.Checked
+            End If
+            color = Val(.ComboBoxColorsNew.Text)
+            props(p).tiffcompression = compressioncodes(Math.Max(0, Array.IndexOf(compressionnames, .ComboBoxCompressionNew.Text)))
+            props(p).fillorder = If(.CheckBoxFillorder.Checked, 2, 1)
+            props(p).multistrip = .CheckBoxMultistrip.Checked
+        End With
+        Try
+            ' Resampling scales the pixels so that the page keeps its size in inches.
+            If resample And (resx <> props(p).resx Or resy <> props(p).resy) Then
+                If vimage2.buffwidth <> 0 Then freeimage(vimage2)
+                rcode = allocimage(vimage2, Math.Max(1, CInt(props(p).imagewidth * resx / props(p).resx)), Math.Max(1, CInt(props(p).imageheight * resy / props(p).resy)), props(p).color)
+                If rcode = 0 Then rcode = resizeex(vimage, vimage2, 1)
+                takevimage2()
+            End If
+            props(p).resx = resx
+            props(p).resy = resy
+            If color <> props(p).color Then
+                Dim page As Bitmap = Image.FromHbitmap(vimage.hBitmap)
+                If color = 1 Then
+                    createvimage_1bit(page, True)
+                ElseIf color = 8 Then
+                    createvimage_8bit(page, True)
+                Else
+                    createvimage_24bit(page, True)
+                End If
+            End If
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Formatting", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            openpage(currentpage, True)
+        End Try
+    End Sub
+
 End Class

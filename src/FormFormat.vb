@@ -63,4 +63,19 @@ Public Class FormFormat
         msg &= "will be unchanged with the effect that the displayed image size (scale) will be larger."
         MessageBox.Show(msg, "Resampling", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
+
+    ''' <summary>
+    ''' The compressions offered follow the colour depth: CCITT G3 and G4 are for 1-bit pages only.
+    ''' </summary>
+    Private Sub ComboBoxColorsNew_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxColorsNew.SelectedIndexChanged
+        Dim chosen As Object = ComboBoxCompressionNew.SelectedItem
+        ComboBoxCompressionNew.Items.Clear()
+        ComboBoxCompressionNew.Items.AddRange(New String() {"None", "LZW", "PackBits"})
+        If ComboBoxColorsNew.Text = "1" Then ComboBoxCompressionNew.Items.AddRange(New String() {"CCITT G3", "CCITT G4"})
+        If chosen IsNot Nothing AndAlso ComboBoxCompressionNew.Items.Contains(chosen) Then
+            ComboBoxCompressionNew.SelectedItem = chosen
+        Else
+            ComboBoxCompressionNew.SelectedIndex = 0
+        End If
+    End Sub
 End Class

@@ -1,6 +1,10 @@
 ''' <summary>
-''' A plain form, so far named only as the type of a Form1 field.
+''' Asks the position a page moves to; otherwise the page dialog, with Tag "OK" when confirmed.
 ''' </summary>
 Public Class FormPagesMove
-    Inherits System.Windows.Forms.Form
+    Inherits FormPages
+
+    Public Sub New()
+        Me.Text = "Move Page"
+    End Sub
 End Class

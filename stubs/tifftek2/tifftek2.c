@@ -412,3 +412,84 @@ int convert8bitto1bit(int mode, imgdes *src, imgdes *res)
     refresh(res);
     return 0;
 }
+
+/* copies pixel (sx, sy) of src to (dx, dy) of res, both of src's depth, in buffer rows */
+static void copypixel(imgdes *src, int sx, int sy, imgdes *res, int dx, int dy)
+{
+    int bpp = hdr(src)->bpp;
+    unsigned char *s = src->ibuff + (size_t)sy * src->buffwidth, *d = res->ibuff + (size_t)dy * res->buffwidth;
+    if (bpp == 1) {
+        if (s[sx >> 3] & (0x80 >> (sx & 7))) d[dx >> 3] |= (unsigned char)(0x80 >> (dx & 7));
+        else d[dx >> 3] &= (unsigned char)~(0x80 >> (dx & 7));
+    } else if (bpp == 8)
+        d[dx] = s[sx];
+    else
+        memcpy(d + dx * 3, s + sx * 3, 3);
+}
+
+/* makes res a width x height image of src's depth and palette */
+static int shape(imgdes *src, imgdes *res, int width, int height)
+{
+    int rc = 0;
+    if (!res->ibuff || hdr(res)->width != width || hdr(res)->height != height || hdr(res)->bpp != hdr(src)->bpp) {
+        freeimage(res);
+        rc = allocimage(res, width, height, hdr(src)->bpp);
+    }
+    if (!rc) memcpy(hdr(res)->pal, hdr(src)->pal, sizeof(hdr(src)->pal));
+    return rc;
+}
+
+/* direction 0 turns the image 90 degrees clockwise, any other counter-clockwise; res is made
+   the turned size and must not be src */
+int rotate90(int direction, imgdes *src, imgdes *res)
+{
+    int w, h, x, y, rc;
+    if (!src->ibuff || src == res) return BAD_MEM;
+    w = hdr(src)->width;
+    h = hdr(src)->height;
+    if ((rc = shape(src, res, h, w))) return rc;
+    for (y = 0; y < h; y++)
+        for (x = 0; x < w; x++)
+            if (direction == 0) copypixel(src, x, y, res, y, w - 1 - x);
+            else copypixel(src, x, y, res, h - 1 - y, x);
+    refresh(res);
+    return 0;
+}
+
+/* each pixel its negative: 1-bit and grey images invert their pixels, a colour palette its
+   entries */
+int negative(imgdes *src, imgdes *res)
+{
+    int x, y, rc, i;
+    header *hs, *hr;
+    if (!src->ibuff) return BAD_MEM;
+    if ((rc = shape(src, res, hdr(src)->width, hdr(src)->height))) return rc;
+    hs = hdr(src);
+    hr = hdr(res);
+    if (hs->bpp == 8 && !is_grey(hs)) {
+        for (i = 0; i < 256; i++) hr->pal[i] = hs->pal[i] ^ 0xFFFFFFu;
+        if (res != src) memcpy(res->ibuff, src->ibuff, (size_t)src->buffwidth * hs->height);
+    } else
+        for (y = 0; y < hs->height; y++)
+            for (x = 0; x < src->buffwidth; x++)
+                res->ibuff[(size_t)y * res->buffwidth + x] = (unsigned char)~src->ibuff[(size_t)y * src->buffwidth + x];
+    refresh(res);
+    return 0;
+}
+
+/* scales src to the size res already has, nearest pixel; res must have src's depth */
+int resizeex(imgdes *src, imgdes *res, int mode)
+{
+    int w, h, x, y;
+    (void)mode;
+    if (!src->ibuff || !res->ibuff || src == res) return BAD_MEM;
+    if (hdr(res)->bpp != hdr(src)->bpp) return BAD_BPP;
+    w = hdr(res)->width;
+    h = hdr(res)->height;
+    memcpy(hdr(res)->pal, hdr(src)->pal, sizeof(hdr(src)->pal));
+    for (y = 0; y < h; y++)
+        for (x = 0; x < w; x++)
+            copypixel(src, (int)((long)x * hdr(src)->width / w), (int)((long)y * hdr(src)->height / h), res, x, y);
+    refresh(res);
+    return 0;
+}
