@@ -7,7 +7,7 @@ all: $(OUT)/libtifftek2.so
 
 $(OUT)/libtifftek2.so: stubs/tifftek2/tifftek2.c
 	mkdir -p $(OUT)
-	gcc -shared -fPIC -O2 -Wall -o $@ $< -ltiff -l:libgdiplus.so.0
+	gcc -shared -fPIC -O2 -Wall -o $@ $< -ltiff -lm -l:libgdiplus.so.0
 
 test: all
 	dotnet build tests/TIFFFixIT.Tests.vbproj -c Release -nologo -v q

@@ -106,6 +106,7 @@ Partial Public Class Form1
                             rect2(lastrect2).Y = startpoint.Y - tempXo.Y
                             rect2(lastrect2).Width = endpoint.X - startpoint.X
                             rect2(lastrect2).Height = endpoint.Y - startpoint.Y
+                            rect2level(lastrect2) = If(MouseUpMethod = "black", 0, 255)
 
                             Application.DoEvents()
                             PictureBox2.Refresh()
@@ -1039,6 +1040,231 @@ Partial Public Class Form1
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Formatting", MessageBoxButtons.OK, MessageBoxIcon.Error)
             openpage(currentpage, True)
+        End Try
+    End Sub
+
+    ' The grey level each pending redaction rectangle is filled with: 0 black, 255 white.
+    Dim rect2level(999) As Integer
+
+    ''' <summary>
+    ''' Starts a selection on the page: the cursor becomes a cross and the mouse handlers draw
+    ''' the rubber band, then act by method ("black", "white", "clean", "deskew").
+    ''' </summary>
+    Private Sub startselection(ByVal method As String)
+        MouseUpMethod = method
+        PictureBox2.Cursor = Cursors.Cross
+    End Sub
+
+    ''' <summary>
+    ''' A rectangle in PictureBox2's coordinates as the page's pixels, through the size shown.
+    ''' </summary>
+    Private Function topage(ByVal r As Rectangle) As Rectangle
+        Dim sx As Double = img.Width / PictureBox2.Image.Width
+        Dim sy As Double = img.Height / PictureBox2.Image.Height
+        Return Rectangle.Intersect(Rectangle.FromLTRB(CInt(r.Left * sx), CInt(r.Top * sy), CInt(r.Right * sx), CInt(r.Bottom * sy)), New Rectangle(0, 0, img.Width, img.Height))
+    End Function
+
+    ''' <summary>
+    ''' Sets an area of the page, in its pixels, to a grey level (0 black, 255 white).
+    ''' </summary>
+    Private Sub fillarea(ByVal r As Rectangle, ByVal level As Integer)
+        If r.Width < 1 Or r.Height < 1 Then Exit Sub
+        vimage.stx = r.Left : vimage.sty = r.Top : vimage.endx = r.Right - 1 : vimage.endy = r.Bottom - 1
+        rcode = zeroimage(level, vimage)
+        vimage.stx = 0 : vimage.sty = 0 : vimage.endx = img.Width - 1 : vimage.endy = img.Height - 1
+    End Sub
+
+    Private Sub ButtonRedaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRedaction.Click
+        ContextMenuStripRedaction.Show(ButtonRedaction, New Point(ButtonRedaction.Width, 0))
+    End Sub
+
+    Private Sub ContextMenuStripRedaction_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStripRedaction.Opening
+        For Each item As ToolStripItem In {ToolStripSeparatorUndo, ConfirmUnconfirmedRedactionToolStripMenuItem, ToolStripSeparatorUndo1, UndoLastUnconfirmedRedactionToolStripMenuItem, UndoAllUnconfirmedRedactionsToolStripMenuItem, ToolStripSeparatorUndo2}
+            item.Visible = lastrect2 >= 0
+        Next
+    End Sub
+
+    Private Sub Black_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemBlack.Click, BlackToolStripMenuItem.Click
+        startselection("black")
+    End Sub
+
+    Private Sub White_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWhite.Click, WhiteToolStripMenuItem.Click
+        startselection("white")
+    End Sub
+
+    ''' <summary>
+    ''' Fills every pending rectangle with its colour and ends the redaction.
+    ''' </summary>
+    Private Sub AcceptRedactions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcceptCompleteToolStripMenuItem.Click, ConfirmUnconfirmedRedactionToolStripMenuItem.Click
+        Try
+            For i As Integer = 0 To lastrect2
+                fillarea(topage(rect2(i)), rect2level(i))
+            Next
+            lastrect2 = -1
+            MouseUpMethod = ""
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Redactions", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub AcceptContinue_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcceptContinueToolStripMenuItem.Click
+        PictureBox2.Cursor = Cursors.Cross
+    End Sub
+
+    Private Sub UndoLastRedaction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelToolStripMenuItem.Click, UndoLastUnconfirmedRedactionToolStripMenuItem.Click
+        If lastrect2 >= 0 Then lastrect2 = lastrect2 - 1
+    End Sub
+
+    Private Sub UndoAllRedactions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoAllUnconfirmedRedactionsToolStripMenuItem.Click
+        lastrect2 = -1
+    End Sub
+
+    Private Sub ButtonBorders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBorders.Click
+        ContextMenuStripBorderClean.Show(ButtonBorders, New Point(ButtonBorders.Width, 0))
+    End Sub
+
+    Private Sub WhiteBorders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWhiteBorders.Click, WhiteoutSelectedBorderAreaToolStripMenuItem.Click
+        startselection("clean")
+    End Sub
+
+    Private Sub ButtonDeskew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDeskew.Click
+        ContextMenuStripDeskew.Show(ButtonDeskew, New Point(ButtonDeskew.Width, 0))
+    End Sub
+
+    Private Sub ManualDeskew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemManual.Click, ManualToolStripMenuItem.Click
+        startselection("deskew")
+    End Sub
+
+    ''' <summary>
+    ''' Accepts the area or line just drawn: a border area is whited out; along a deskew line the
+    ''' page is turned so that the line becomes level.
+    ''' </summary>
+    Private Sub MenuItemAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemAccept.Click
+        Dim a As Point = PictureBox2.PointToClient(startpoint)
+        Dim b As Point = PictureBox2.PointToClient(endpoint)
+        Try
+            If MouseUpMethod = "clean" Then
+                fillarea(topage(Rectangle.FromLTRB(Math.Min(a.X, b.X), Math.Min(a.Y, b.Y), Math.Max(a.X, b.X), Math.Max(a.Y, b.Y))), 255)
+            ElseIf MouseUpMethod = "deskew" Then
+                Dim line As Rectangle = topage(New Rectangle(0, 0, Math.Abs(b.X - a.X), Math.Abs(b.Y - a.Y)))
+                turnpage(Math.Atan2(Math.Sign(b.Y - a.Y) * line.Height, Math.Sign(b.X - a.X) * line.Width) * 180 / Math.PI)
+            End If
+            MouseUpMethod = ""
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub MenuItemCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemCancel.Click
+        MouseUpMethod = ""
+        PictureBox2.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' Turns the page in vimage counter-clockwise by a skew measured clockwise, so that what
+    ''' lay at that angle becomes level. A line pointing left lies at the same skew as one
+    ''' pointing right.
+    ''' </summary>
+    Private Sub turnpage(ByVal skew As Double)
+        If skew > 90 Then skew = skew - 180
+        If skew < -90 Then skew = skew + 180
+        rcode = rotateex(-skew, vimage, vimage2, 1)
+        takevimage2()
+    End Sub
+
+    ''' <summary>
+    ''' The skew of the page's content in degrees, clockwise positive, within 5 degrees: the angle
+    ''' along which its dark pixels line up best in rows, as text lines and rules do.
+    ''' </summary>
+    Private Function measureskew() As Double
+        Dim w As Integer = img.Width, h As Integer = img.Height
+        Dim data As BitmapData = img.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+        Dim pixels(data.Stride * h - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(data.Scan0, pixels, 0, pixels.Length)
+        img.UnlockBits(data)
+        ' Every step-th pixel of every step-th row is looked at, about a million in all.
+        Dim stp As Integer = Math.Max(1, CInt(Math.Sqrt(w * CDbl(h) / 1000000)))
+        Dim xs As New List(Of Integer), ys As New List(Of Integer)
+        For y As Integer = 0 To h - 1 Step stp
+            For x As Integer = 0 To w - 1 Step stp
+                Dim i As Integer = y * data.Stride + x * 3
+                If CInt(pixels(i)) + pixels(i + 1) + pixels(i + 2) < 384 Then xs.Add(x) : ys.Add(y)
+            Next
+        Next
+        Dim best As Double = 0, bestscore As Double = -1
+        Dim margin As Integer = CInt(w * Math.Tan(5 * Math.PI / 180)) + 1
+        For tenth As Integer = -50 To 50
+            Dim t As Double = Math.Tan(tenth / 10 * Math.PI / 180)
+            Dim rows(h + 2 * margin) As Integer
+            Dim score As Double = 0
+            For k As Integer = 0 To xs.Count - 1
+                rows(CInt(ys(k) - xs(k) * t) + margin) += 1
+            Next
+            For Each n As Integer In rows
+                score += CDbl(n) * n
+            Next
+            If score > bestscore Then bestscore = score : best = tenth / 10
+        Next
+        Return best
+    End Function
+
+    Private Sub AutoDeskew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAuto.Click, AutomaticToolStripMenuItem.Click
+        Try
+            Dim skew As Double = measureskew()
+            ' A level page is left as it is.
+            If skew = 0 Then Exit Sub
+            turnpage(skew)
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Deskew", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Turns the black areas of a 1-bit page that reach its edges white; black that does not
+    ''' reach an edge stays.
+    ''' </summary>
+    Private Sub whiteflood()
+        Dim w As Integer = img.Width, h As Integer = img.Height
+        Dim data As BitmapData = img.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadWrite, PixelFormat.Format1bppIndexed)
+        Dim bits(data.Stride * h - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(data.Scan0, bits, 0, bits.Length)
+        Dim todo As New Stack(Of Integer)
+        For x As Integer = 0 To w - 1
+            todo.Push(x) : todo.Push((h - 1) * w + x)
+        Next
+        For y As Integer = 0 To h - 1
+            todo.Push(y * w) : todo.Push(y * w + w - 1)
+        Next
+        ' Palette index 0 is black: a black pixel is a clear bit, and is set to make it white.
+        Do While todo.Count > 0
+            Dim p As Integer = todo.Pop()
+            Dim x As Integer = p Mod w, y As Integer = p \ w
+            Dim i As Integer = y * data.Stride + x \ 8
+            Dim bit As Byte = CByte(&H80 >> (x Mod 8))
+            If (bits(i) And bit) = 0 Then
+                bits(i) = bits(i) Or bit
+                If x > 0 Then todo.Push(p - 1)
+                If x < w - 1 Then todo.Push(p + 1)
+                If y > 0 Then todo.Push(p - w)
+                If y < h - 1 Then todo.Push(p + w)
+            End If
+        Loop
+        Runtime.InteropServices.Marshal.Copy(bits, 0, data.Scan0, bits.Length)
+        img.UnlockBits(data)
+        pageimage = img
+        createvimage()
+    End Sub
+
+    Private Sub WhiteFlood_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWhiteFlood.Click, WhitefloodBlackBordersToolStripMenuItem.Click
+        Try
+            If img.PixelFormat <> PixelFormat.Format1bppIndexed Then Exit Sub
+            whiteflood()
+            keeppage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Clean Borders", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

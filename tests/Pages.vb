@@ -86,4 +86,29 @@ Public Module Pages
         End Using
     End Function
 
+    ''' <summary>A one-page 1-bit G4 file at 100 dpi of what draw draws on a white page.</summary>
+    Public Function Drawn(ByVal name As String, ByVal w As Integer, ByVal h As Integer, ByVal draw As Action(Of Graphics)) As String
+        Dim target As String = IO.Path.Combine(Folder, name & ".tif")
+        Dim pnm As String = IO.Path.Combine(Folder, name & ".pnm")
+        IO.Directory.CreateDirectory(Folder)
+        Using page As New Bitmap(w, h), g As Graphics = Graphics.FromImage(page)
+            g.Clear(Color.White)
+            draw(g)
+            Dim data As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("P4" & vbLf & w & " " & h & vbLf))
+            For y As Integer = 0 To h - 1
+                For x As Integer = 0 To w - 1 Step 8
+                    Dim b As Integer = 0
+                    For k As Integer = 0 To 7
+                        If x + k < w AndAlso page.GetPixel(x + k, y).GetBrightness() < 0.5 Then b = b Or (&H80 >> k)
+                    Next
+                    data.Add(CByte(b))
+                Next
+            Next
+            IO.File.WriteAllBytes(pnm, data.ToArray())
+        End Using
+        IO.File.Delete(target)
+        Run("ppm2tiff", "-c g4 -R 100 " & pnm & " " & target)
+        Return target
+    End Function
+
 End Module

@@ -14,6 +14,7 @@
 #include <stdint.h>
 #include <stdlib.h>
 #include <string.h>
+#include <math.h>
 #include <tiffio.h>
 
 typedef struct {
@@ -490,6 +491,71 @@ int resizeex(imgdes *src, imgdes *res, int mode)
     for (y = 0; y < h; y++)
         for (x = 0; x < w; x++)
             copypixel(src, (int)((long)x * hdr(src)->width / w), (int)((long)y * hdr(src)->height / h), res, x, y);
+    refresh(res);
+    return 0;
+}
+
+/* the pixel value nearest the grey level: a bit for 1-bit, a palette index for 8-bit */
+static int nearest(header *h, int level)
+{
+    int i, best = 0, d, bestd = 1 << 30;
+    if (h->bpp == 1) return level >= 128;
+    for (i = 0; i < 256; i++) {
+        int r = (h->pal[i] >> 16) & 0xFF, g = (h->pal[i] >> 8) & 0xFF, b = h->pal[i] & 0xFF;
+        d = (r - level) * (r - level) + (g - level) * (g - level) + (b - level) * (b - level);
+        if (d < bestd) bestd = d, best = i;
+    }
+    return best;
+}
+
+static void setpixel(imgdes *im, int x, int y, int value)
+{
+    unsigned char *d = im->ibuff + (size_t)y * im->buffwidth;
+    int bpp = hdr(im)->bpp;
+    if (bpp == 1) {
+        if (value) d[x >> 3] |= (unsigned char)(0x80 >> (x & 7));
+        else d[x >> 3] &= (unsigned char)~(0x80 >> (x & 7));
+    } else if (bpp == 8)
+        d[x] = (unsigned char)value;
+    else
+        memset(d + x * 3, value, 3);
+}
+
+/* sets the image area stx..endx, sty..endy (rows counted from the top) to the grey level */
+int zeroimage(int level, imgdes *image)
+{
+    int x, y, value;
+    header *h;
+    if (!image->ibuff) return BAD_MEM;
+    h = hdr(image);
+    value = h->bpp == 24 ? level : nearest(h, level);
+    for (y = image->sty < 0 ? 0 : image->sty; y <= image->endy && y < h->height; y++)
+        for (x = image->stx < 0 ? 0 : image->stx; x <= image->endx && x < h->width; x++)
+            setpixel(image, x, h->height - 1 - y, value);
+    refresh(image);
+    return 0;
+}
+
+/* turns src by angle degrees about its centre, clockwise for a positive angle, into res of the
+   same size, nearest pixel; the corners left uncovered are white */
+int rotateex(double angle, imgdes *src, imgdes *res, int mode)
+{
+    int w, h, x, y, sx, sy, rc, white;
+    double a = angle * 3.14159265358979 / 180, c = cos(a), s = sin(a);
+    (void)mode;
+    if (!src->ibuff || src == res) return BAD_MEM;
+    w = hdr(src)->width;
+    h = hdr(src)->height;
+    if ((rc = shape(src, res, w, h))) return rc;
+    white = hdr(src)->bpp == 24 ? 255 : nearest(hdr(src), 255);
+    for (y = 0; y < h; y++)
+        for (x = 0; x < w; x++) {
+            double dx = x - (w - 1) / 2.0, dy = y - (h - 1) / 2.0;   /* y from the top */
+            sx = (int)floor(dx * c + dy * s + (w - 1) / 2.0 + 0.5);
+            sy = (int)floor(-dx * s + dy * c + (h - 1) / 2.0 + 0.5);
+            if (sx < 0 || sy < 0 || sx >= w || sy >= h) setpixel(res, x, h - 1 - y, white);
+            else copypixel(src, sx, h - 1 - sy, res, x, h - 1 - y);
+        }
     refresh(res);
     return 0;
 }
