@@ -1121,6 +1121,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ButtonBorders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonBorders.Click
+        If (Control.ModifierKeys And Keys.Control) <> 0 Then MultipageBorderClean_Click(sender, e) : Exit Sub
         ContextMenuStripBorderClean.Show(ButtonBorders, New Point(ButtonBorders.Width, 0))
     End Sub
 
@@ -1129,6 +1130,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ButtonDeskew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDeskew.Click
+        If (Control.ModifierKeys And Keys.Control) <> 0 Then MultipageDeskew_Click(sender, e) : Exit Sub
         ContextMenuStripDeskew.Show(ButtonDeskew, New Point(ButtonDeskew.Width, 0))
     End Sub
 
@@ -1175,32 +1177,43 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The skew of the page's content in degrees, clockwise positive, within 5 degrees: the angle
-    ''' along which its dark pixels line up best in rows, as text lines and rules do.
+    ''' The dark pixels of the page on show, looking at every step-th pixel of every step-th row,
+    ''' about a million in all; looked gives how many were looked at.
     ''' </summary>
-    Private Function measureskew() As Double
+    Private Function darkpoints(ByRef looked As Integer) As List(Of Point)
         Dim w As Integer = img.Width, h As Integer = img.Height
         Dim data As BitmapData = img.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
         Dim pixels(data.Stride * h - 1) As Byte
         Runtime.InteropServices.Marshal.Copy(data.Scan0, pixels, 0, pixels.Length)
         img.UnlockBits(data)
-        ' Every step-th pixel of every step-th row is looked at, about a million in all.
         Dim stp As Integer = Math.Max(1, CInt(Math.Sqrt(w * CDbl(h) / 1000000)))
-        Dim xs As New List(Of Integer), ys As New List(Of Integer)
+        Dim dark As New List(Of Point)
+        looked = 0
         For y As Integer = 0 To h - 1 Step stp
             For x As Integer = 0 To w - 1 Step stp
                 Dim i As Integer = y * data.Stride + x * 3
-                If CInt(pixels(i)) + pixels(i + 1) + pixels(i + 2) < 384 Then xs.Add(x) : ys.Add(y)
+                looked += 1
+                If CInt(pixels(i)) + pixels(i + 1) + pixels(i + 2) < 384 Then dark.Add(New Point(x, y))
             Next
         Next
+        Return dark
+    End Function
+
+    ''' <summary>
+    ''' The skew of the page's content in degrees, clockwise positive, within 5 degrees: the angle
+    ''' along which its dark pixels line up best in rows, as text lines and rules do.
+    ''' </summary>
+    Private Function measureskew() As Double
+        Dim looked As Integer
+        Dim dark As List(Of Point) = darkpoints(looked)
         Dim best As Double = 0, bestscore As Double = -1
-        Dim margin As Integer = CInt(w * Math.Tan(5 * Math.PI / 180)) + 1
+        Dim margin As Integer = CInt(img.Width * Math.Tan(5 * Math.PI / 180)) + 1
         For tenth As Integer = -50 To 50
             Dim t As Double = Math.Tan(tenth / 10 * Math.PI / 180)
-            Dim rows(h + 2 * margin) As Integer
+            Dim rows(img.Height + 2 * margin) As Integer
             Dim score As Double = 0
-            For k As Integer = 0 To xs.Count - 1
-                rows(CInt(ys(k) - xs(k) * t) + margin) += 1
+            For Each d As Point In dark
+                rows(CInt(d.Y - d.X * t) + margin) += 1
             Next
             For Each n As Integer In rows
                 score += CDbl(n) * n
@@ -1210,13 +1223,19 @@ Partial Public Class Form1
         Return best
     End Function
 
+    ''' <summary>
+    ''' Deskews the page on show by its measured skew; a level page is left as it is.
+    ''' </summary>
+    Private Sub deskewpage()
+        Dim skew As Double = measureskew()
+        If skew = 0 Then Exit Sub
+        turnpage(skew)
+        keeppage()
+    End Sub
+
     Private Sub AutoDeskew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemAuto.Click, AutomaticToolStripMenuItem.Click
         Try
-            Dim skew As Double = measureskew()
-            ' A level page is left as it is.
-            If skew = 0 Then Exit Sub
-            turnpage(skew)
-            keeppage()
+            deskewpage()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Deskew", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -1258,14 +1277,216 @@ Partial Public Class Form1
         createvimage()
     End Sub
 
+    ''' <summary>
+    ''' White-floods the black borders of the page on show, when it is a 1-bit page.
+    ''' </summary>
+    Private Sub cleanpage()
+        If img.PixelFormat <> PixelFormat.Format1bppIndexed Then Exit Sub
+        whiteflood()
+        keeppage()
+    End Sub
+
     Private Sub WhiteFlood_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWhiteFlood.Click, WhitefloodBlackBordersToolStripMenuItem.Click
         Try
-            If img.PixelFormat <> PixelFormat.Format1bppIndexed Then Exit Sub
-            whiteflood()
-            keeppage()
+            cleanpage()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Clean Borders", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Draws on the page on show at its colour depth, and keeps it.
+    ''' </summary>
+    Private Sub drawonpage(ByVal draw As Action(Of Graphics))
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim page As New Bitmap(img.Width, img.Height, PixelFormat.Format24bppRgb)
+        Dim g As Graphics = Graphics.FromImage(page)
+        g.DrawImage(img, New Rectangle(0, 0, img.Width, img.Height))
+        draw(g)
+        g.Dispose()
+        If props(p).color = 1 Then
+            createvimage_1bit(page, True)
+        ElseIf props(p).color = 8 Then
+            createvimage_8bit(page, True)
+        Else
+            createvimage_24bit(page, True)
+        End If
+        keeppage()
+    End Sub
+
+    ''' <summary>
+    ''' Asks a page range as Save Range of Pages does. False when it is cancelled or wrong.
+    ''' </summary>
+    Private Function askrange(ByVal title As String, ByRef frompage As Integer, ByRef topage As Integer) As Boolean
+        frmPageRange = New FormFromToPage
+        frmPageRange.Label1.Text = "Please specify page range (1-" & ListBox1.Items.Count & ")."
+        frmPageRange.TextBoxFrom.Text = 1
+        frmPageRange.TextBoxTo.Text = ListBox1.Items.Count
+        frmPageRange.ShowDialog()
+        If frmPageRange.Tag <> "OK" Then Return False
+        frompage = Val(frmPageRange.TextBoxFrom.Text) - 1
+        topage = Val(frmPageRange.TextBoxTo.Text) - 1
+        If frompage < 0 Or topage > ListBox1.Items.Count - 1 Or topage < frompage Then
+            MessageBox.Show("Incorrect page range.", title, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Makes the same change to each page at display positions frompage to topage, then shows
+    ''' again the page that was on show.
+    ''' </summary>
+    Private Sub forpages(ByVal frompage As Integer, ByVal topage As Integer, ByVal change As Action)
+        Dim shown As Integer = currentpage
+        Try
+            For i As Integer = frompage To topage
+                openpage(i, True)
+                change()
+            Next
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        showpages(shown)
+    End Sub
+
+    ' An annotation's text height in inches, by size: Small, Medium, Large.
+    Private ReadOnly annotationheights As Single() = {0.12, 0.2, 0.35}
+
+    ''' <summary>
+    ''' Asks the annotation, starting from the last one. False when it is cancelled or empty.
+    ''' </summary>
+    Private Function askannotation() As Boolean
+        frmannotation = New FormAnnotation
+        frmannotation.TextBoxText.Text = annotationtext
+        frmannotation.ComboBoxPosition.SelectedIndex = lastannotationposistion
+        frmannotation.ComboBoxSize.SelectedIndex = lastannotationsize
+        frmannotation.ShowDialog()
+        If frmannotation.Tag <> "OK" Then Return False
+        If frmannotation.TextBoxText.Text.Trim() = "" Then
+            MessageBox.Show("Please enter the annotation text.", "Annotation", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        annotationtext = frmannotation.TextBoxText.Text
+        lastannotationposistion = frmannotation.ComboBoxPosition.SelectedIndex
+        lastannotationsize = frmannotation.ComboBoxSize.SelectedIndex
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Writes annotationtext on the page on show in black, in the corner or at the edge chosen,
+    ''' a quarter inch in and as high in inches as the size chosen.
+    ''' </summary>
+    Private Sub annotatepage()
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim font As New Font(FontFamily.GenericSansSerif, annotationheights(lastannotationsize) * props(p).resy, FontStyle.Regular, GraphicsUnit.Pixel)
+        Dim place As New StringFormat
+        Dim area As New RectangleF(props(p).resx / 4, props(p).resy / 4, img.Width - props(p).resx / 2, img.Height - props(p).resy / 2)
+        ' Positions 0 to 5 are top left, center and right, then bottom left, center and right.
+        place.Alignment = CType(lastannotationposistion Mod 3, StringAlignment)
+        place.LineAlignment = If(lastannotationposistion < 3, StringAlignment.Near, StringAlignment.Far)
+        drawonpage(Sub(g) g.DrawString(annotationtext, font, Brushes.Black, area, place))
+    End Sub
+
+    Private Sub ButtonAnnotation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnnotation.Click, AnnotationToolStripMenuItem.Click
+        If sender Is ButtonAnnotation And (Control.ModifierKeys And Keys.Control) <> 0 Then MultiAnnotations_Click(sender, e) : Exit Sub
+        Try
+            If askannotation() Then annotatepage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Annotation", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub MultiAnnotations_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MultiAnnotationsToolStripMenuItem.Click
+        Dim frompage, topage As Integer
+        If askrange("Annotation", frompage, topage) AndAlso askannotation() Then forpages(frompage, topage, AddressOf annotatepage)
+    End Sub
+
+    ' The watermark's kind last chosen: see-through or solid.
+    Dim watermarkseethrough As Boolean = True
+
+    ''' <summary>
+    ''' Asks the watermark, starting from the last text. False when it is cancelled or empty.
+    ''' </summary>
+    Private Function askwatermark() As Boolean
+        frmWatermark = New FormWatermark
+        frmWatermark.TextBoxText.Text = watermarktext
+        frmWatermark.RadioButtonSolid.Checked = Not watermarkseethrough
+        frmWatermark.ShowDialog()
+        If frmWatermark.Tag <> "OK" Or frmWatermark.TextBoxText.Text.Trim() = "" Then Return False
+        watermarktext = frmWatermark.TextBoxText.Text
+        watermarkseethrough = frmWatermark.RadioButtonTransparent.Checked
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Writes watermarktext large across the page on show: see-through as the letters' outlines,
+    ''' which leave the page readable beneath, or solid.
+    ''' </summary>
+    Private Sub watermarkpage()
+        Dim w As Integer = img.Width, h As Integer = img.Height
+        Dim path As New Drawing2D.GraphicsPath
+        Dim grey As Color = Color.FromArgb(64, 64, 64)
+        path.AddString(watermarktext, FontFamily.GenericSansSerif, FontStyle.Bold, 100, New Point(0, 0), StringFormat.GenericDefault)
+        Dim bounds As RectangleF = path.GetBounds()
+        Dim scale As Single = Math.Min(w * 0.8F / bounds.Width, h * 0.3F / bounds.Height)
+        Dim fit As New Drawing2D.Matrix
+        fit.Translate(w / 2, h / 2)
+        fit.Scale(scale, scale)
+        fit.Translate(-bounds.X - bounds.Width / 2, -bounds.Y - bounds.Height / 2)
+        path.Transform(fit)
+        watermarkbmp_transp = New Bitmap(w, h)
+        Using g As Graphics = Graphics.FromImage(watermarkbmp_transp)
+            g.DrawPath(New Pen(grey, Math.Max(1, w \ 300)), path)
+        End Using
+        watermarkbmpsolid = New Bitmap(w, h)
+        Using g As Graphics = Graphics.FromImage(watermarkbmpsolid)
+            g.FillPath(New SolidBrush(grey), path)
+        End Using
+        watermarkbmp = If(watermarkseethrough, watermarkbmp_transp, watermarkbmpsolid)
+        drawonpage(Sub(g) g.DrawImage(watermarkbmp, 0, 0, w, h))
+    End Sub
+
+    Private Sub ButtonWatermark_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonWatermark.Click, WatermarkToolStripMenuItem.Click
+        If sender Is ButtonWatermark And (Control.ModifierKeys And Keys.Control) <> 0 Then MultipageWatermarks_Click(sender, e) : Exit Sub
+        Try
+            If askwatermark() Then watermarkpage()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Watermark", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub MultipageWatermarks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MultipageWatermarksToolStripMenuItem.Click
+        Dim frompage, topage As Integer
+        If askrange("Watermark", frompage, topage) AndAlso askwatermark() Then forpages(frompage, topage, AddressOf watermarkpage)
+    End Sub
+
+    Private Sub MultipageDeskew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MultipageDeskewToolStripMenuItem.Click
+        Dim frompage, topage As Integer
+        If askrange("Deskew", frompage, topage) Then forpages(frompage, topage, AddressOf deskewpage)
+    End Sub
+
+    Private Sub MultipageBorderClean_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MultipageBorderCleanToolStripMenuItem.Click
+        Dim frompage, topage As Integer
+        If askrange("Clean Borders", frompage, topage) Then forpages(frompage, topage, AddressOf cleanpage)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the first page after the one on show with next to no dark pixels, at most one in a
+    ''' thousand; with none, the page on show stays.
+    ''' </summary>
+    Private Sub MoveToNextBlankPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToNextPlankPageToolStripMenuItem.Click
+        Dim shown As Integer = currentpage
+        Dim looked As Integer
+        For i As Integer = shown + 1 To ListBox1.Items.Count - 1
+            openpage(i, False)
+            If darkpoints(looked).Count * 1000 <= looked Then
+                openpage(i, True)
+                Exit Sub
+            End If
+        Next
+        openpage(shown, True)
+        MessageBox.Show("There is no blank page after page " & (shown + 1) & ".", "Find Blank Page", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
 End Class

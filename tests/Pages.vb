@@ -86,8 +86,8 @@ Public Module Pages
         End Using
     End Function
 
-    ''' <summary>A one-page 1-bit G4 file at 100 dpi of what draw draws on a white page.</summary>
-    Public Function Drawn(ByVal name As String, ByVal w As Integer, ByVal h As Integer, ByVal draw As Action(Of Graphics)) As String
+    ''' <summary>A one-page 1-bit G4 file of what draw draws on a white page.</summary>
+    Public Function Drawn(ByVal name As String, ByVal w As Integer, ByVal h As Integer, ByVal draw As Action(Of Graphics), Optional ByVal dpi As Integer = 100) As String
         Dim target As String = IO.Path.Combine(Folder, name & ".tif")
         Dim pnm As String = IO.Path.Combine(Folder, name & ".pnm")
         IO.Directory.CreateDirectory(Folder)
@@ -107,7 +107,7 @@ Public Module Pages
             IO.File.WriteAllBytes(pnm, data.ToArray())
         End Using
         IO.File.Delete(target)
-        Run("ppm2tiff", "-c g4 -R 100 " & pnm & " " & target)
+        Run("ppm2tiff", "-c g4 -R " & dpi & " " & pnm & " " & target)
         Return target
     End Function
 

@@ -79,14 +79,8 @@ Public Class SelectionTests
 
     <Fact>
     Public Sub BorderCleaningWhitesOutTheBorders()
-        Dim framed As String = Pages.Drawn("framed", 200, 200, Sub(g)
-                                                               g.FillRectangle(Brushes.Black, 0, 0, 200, 200)
-                                                               g.FillRectangle(Brushes.White, 20, 20, 160, 160)
-                                                               g.FillRectangle(Brushes.Black, 60, 60, 40, 40)
-                                                               g.FillRectangle(Brushes.Black, 120, 120, 40, 40)
-                                                           End Sub)
         Using user As New User
-            OpenTests.OpenFile(user, framed)
+            OpenTests.OpenFile(user, Framed())
             With user.Form
                 .ButtonBorders.PerformClick()
                 .ToolStripMenuItemWhiteBorders.PerformClick()
@@ -105,8 +99,18 @@ Public Class SelectionTests
         End Using
     End Sub
 
+    ''' <summary>A page in a black frame, with a black block inside it at 60 to 100 and one at 120 to 160.</summary>
+    Public Shared Function Framed() As String
+        Return Pages.Drawn("framed", 200, 200, Sub(g)
+                                                   g.FillRectangle(Brushes.Black, 0, 0, 200, 200)
+                                                   g.FillRectangle(Brushes.White, 20, 20, 160, 160)
+                                                   g.FillRectangle(Brushes.Black, 60, 60, 40, 40)
+                                                   g.FillRectangle(Brushes.Black, 120, 120, 40, 40)
+                                               End Sub)
+    End Function
+
     ''' <summary>Four lines turned 3 degrees clockwise.</summary>
-    Private Shared Function Skewed() As String
+    Public Shared Function Skewed() As String
         Return Pages.Drawn("skewed", 400, 300, Sub(g)
                                                    For y As Integer = 60 To 240 Step 60
                                                        g.DrawLine(New Pen(Color.Black, 3), 20, y, 380, y + CSng(360 * Math.Tan(3 * Math.PI / 180)))
@@ -114,9 +118,9 @@ Public Class SelectionTests
                                                End Sub)
     End Function
 
-    ''' <summary>How far the first line's top falls from x = 60 to x = 340 of the saved page, in pixels.</summary>
-    Private Shared Function Fall(ByVal user As User) As Integer
-        Using page As Bitmap = Pages.Picture(EditTests.SaveAll(user, "deskewed.tif"), 0)
+    ''' <summary>How far the first line's top falls from x = 60 to x = 340 of a saved page, in pixels.</summary>
+    Public Shared Function Fall(ByVal user As User, Optional ByVal index As Integer = 0) As Integer
+        Using page As Bitmap = Pages.Picture(EditTests.SaveAll(user, "deskewed.tif"), index)
             Dim top = Function(x As Integer) Enumerable.Range(0, 300).First(Function(y) page.GetPixel(x, y).GetBrightness() < 0.5)
             Return top(340) - top(60)
         End Using
