@@ -4,12 +4,19 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 missing=""
-for p in mono-devel libgdiplus libtiff-dev libtiff-tools gcc make xvfb openbox xdotool; do
+for p in mono-devel libgdiplus libtiff-dev libtiff-tools gcc make xvfb openbox xdotool cups printer-driver-cups-pdf; do
     dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"
 done
 if [ -n "$missing" ]; then
     apt-get update -q
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
+fi
+# Printing needs a printer: CUPS's PDF printer, which writes each job as a PDF file.
+if ! lpstat -p PDF >/dev/null 2>&1; then
+    pgrep -x cupsd >/dev/null || cupsd
+    for i in 1 2 3 4 5; do lpstat -r >/dev/null 2>&1 && break; sleep 1; done
+    lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
+    lpadmin -d PDF
 fi
 make test
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"

@@ -1489,4 +1489,179 @@ Partial Public Class Form1
         MessageBox.Show("There is no blank page after page " & (shown + 1) & ".", "Find Blank Page", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
+    Private Sub Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItemA.Click, PrintAllPagesToolStripMenuItem.Click
+        printpages(True)
+    End Sub
+
+    Private Sub PrintCurrentPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintCurrentPageToolStripMenuItem.Click
+        printpages(False)
+    End Sub
+
+    ''' <summary>
+    ''' Prints, after PrintDialog2, all pages or the range given in it, or the current page alone,
+    ''' in display order and as edited.
+    ''' </summary>
+    Private Sub printpages(ByVal all As Boolean)
+        Dim shown As Integer = currentpage
+        If lastrect2 >= 0 Then checkredactionstatus() : Exit Sub
+        With PrintDocument1.PrinterSettings
+            .MinimumPage = 1
+            .MaximumPage = ListBox1.Items.Count
+            .FromPage = 1
+            .ToPage = ListBox1.Items.Count
+            .PrintRange = PrintRange.AllPages
+        End With
+        PrintDialog2.Document = PrintDocument1
+        PrintDialog2.AllowSomePages = all
+        If PrintDialog2.ShowDialog() <> DialogResult.OK Then Exit Sub
+        printfrompage = currentpage
+        printtopage = currentpage
+        If all Then
+            printfrompage = 0
+            printtopage = ListBox1.Items.Count - 1
+            If PrintDocument1.PrinterSettings.PrintRange = PrintRange.SomePages Then
+                printfrompage = PrintDocument1.PrinterSettings.FromPage - 1
+                printtopage = PrintDocument1.PrinterSettings.ToPage - 1
+            End If
+        End If
+        If printfrompage < 0 Or printtopage > ListBox1.Items.Count - 1 Or printtopage < printfrompage Then
+            MessageBox.Show("Incorrect page range.", "Print", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        printcopies = PrintDocument1.PrinterSettings.Copies
+        printcounter = printfrompage
+        Try
+            PrintDocument1.Print()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Print", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        openpage(shown, True)
+    End Sub
+
+    ''' <summary>
+    ''' Prints the page at display position printcounter, fitted to the printable area and keeping
+    ''' its proportions, then moves on to the next until printtopage.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim p As Integer = ListBox1.Items(printcounter)
+        openpage(printcounter, False)
+        ' The page's size in hundredths of an inch, the printer's unit.
+        Dim w As Double = img.Width / props(p).resx * 100
+        Dim h As Double = img.Height / props(p).resy * 100
+        Dim scale As Double = Math.Min(e.MarginBounds.Width / w, e.MarginBounds.Height / h)
+        e.Graphics.DrawImage(img, CSng(e.MarginBounds.X), CSng(e.MarginBounds.Y), CSng(w * scale), CSng(h * scale))
+        printcounter = printcounter + 1
+        e.HasMorePages = printcounter <= printtopage
+    End Sub
+
+    ''' <summary>
+    ''' Writes every page, in display order and as edited, to a PDF file, one PDF page each sized
+    ''' from the page's pixels and resolution; the Encrypted filter asks a password that the PDF
+    ''' then needs to open. Demo mode adds the DEMO page last.
+    ''' </summary>
+    Private Sub TIFF2PDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TIFF2PDFToolStripMenuItem.Click
+        Dim password As String = ""
+        Dim shown As Integer = currentpage
+        If lastrect2 >= 0 Then checkredactionstatus() : Exit Sub
+        SaveFileDialog3.FileName = ""
+        SaveFileDialog3.Title = "TIFF-to-PDF Conversion"
+        If SaveFileDialog3.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If SaveFileDialog3.FilterIndex = 2 Then
+            password = InputBox("Please enter the PDF password.", "PDF Password")
+            If password = "" Then Exit Sub
+        End If
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            Dim document As New PdfSharp.Pdf.PdfDocument
+            For i As Integer = 0 To ListBox1.Items.Count - 1
+                openpage(i, False)
+                addpdfpage(document, img, props(ListBox1.Items(i)).resx, props(ListBox1.Items(i)).resy)
+            Next
+            If demoversion Then addpdfpage(document, Image.FromHbitmap(vimage_demo.hBitmap), 200, 200)
+            If password <> "" Then
+                document.SecuritySettings.UserPassword = password
+                document.SecuritySettings.OwnerPassword = password
+            End If
+            document.Save(SaveFileDialog3.FileName)
+            Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "TIFF-to-PDF Conversion", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        openpage(shown, True)
+    End Sub
+
+    Private Sub addpdfpage(ByVal document As PdfSharp.Pdf.PdfDocument, ByVal page As Bitmap, ByVal resx As Integer, ByVal resy As Integer)
+        Dim png As New IO.MemoryStream
+        page.Save(png, ImageFormat.Png)
+        png.Position = 0
+        Dim picture As PdfSharp.Drawing.XImage = PdfSharp.Drawing.XImage.FromStream(png)
+        Dim pdfpage As PdfSharp.Pdf.PdfPage = document.AddPage()
+        pdfpage.Width = PdfSharp.Drawing.XUnit.FromPoint(page.Width * 72.0 / resx)
+        pdfpage.Height = PdfSharp.Drawing.XUnit.FromPoint(page.Height * 72.0 / resy)
+        Using gfx As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(pdfpage)
+            gfx.DrawImage(picture, 0, 0, pdfpage.Width.Point, pdfpage.Height.Point)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Writes every page of the TIFF files picked, in the order picked and each as it is in its
+    ''' file, to one target file. Demo mode adds the DEMO page last.
+    ''' </summary>
+    Private Sub AppendFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AppendFilesToolStripMenuItem.Click
+        Dim totalpages As Integer
+        Dim pagearray(0) As Integer
+        Dim info As TiffDataEx
+        Dim resx, resy, rez As Integer
+        Dim written As Integer = 0
+        Dim tempfile As String = tempfolder & "append.tif"
+        OpenFileDialog2.FileName = ""
+        OpenFileDialog2.Title = "Append Files"
+        OpenFileDialog2.Filter = "TIFF Files (*.tif)|*.tif|All Files (*.*)|*.*"
+        OpenFileDialog2.Multiselect = True
+        If OpenFileDialog2.ShowDialog() <> DialogResult.OK Then Exit Sub
+        ' Every file is checked before anything is written.
+        For Each file As String In OpenFileDialog2.FileNames
+            rcode = tiffgetpageinfo(file, totalpages, pagearray(0), 0)
+            If rcode <> 0 Or totalpages < 1 Then
+                MessageBox.Show(file & " is not a TIFF file.  Nothing was written.", "Append Files", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+        Next
+        SaveFileDialog2.FileName = ""
+        SaveFileDialog2.Title = "Append Files To"
+        SaveFileDialog2.Filter = "TIFF Files (*.tif)|*.tif"
+        SaveFileDialog2.DefaultExt = "tif"
+        If SaveFileDialog2.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            If IO.File.Exists(tempfile) Then IO.File.Delete(tempfile)
+            For Each file As String In OpenFileDialog2.FileNames
+                rcode = tiffgetpageinfo(file, totalpages, pagearray(0), 0)
+                For k As Integer = 0 To totalpages - 1
+                    rcode = tiffinfopagebyindexex(file, info, k)
+                    tiffgetxyresolutionpagebyindex(file, resx, resy, rez, k)
+                    If vimage2.buffwidth <> 0 Then freeimage(vimage2)
+                    rcode = allocimage(vimage2, info.width, info.length, info.vbitcount)
+                    If rcode = 0 Then rcode = loadtifpagebyindex(file, vimage2, k)
+                    tiffsetxyresolution(resx, resy, 2)
+                    If rcode = 0 Then rcode = savetifpage(tempfile, vimage2, info.comp, written)
+                    If rcode <> 0 Then Throw New Exception("Error appending page " & (k + 1) & " of " & file & ".  " & rcode)
+                    written = written + 1
+                Next
+            Next
+            If demoversion Then
+                tiffsetxyresolution(200, 200, 2)
+                rcode = savetifpage(tempfile, vimage_demo, 4, written)
+            End If
+            IO.File.Copy(tempfile, SaveFileDialog2.FileName, True)
+            IO.File.Delete(tempfile)
+            Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "Append Files", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+        If vimage2.buffwidth <> 0 Then freeimage(vimage2)
+    End Sub
+
 End Class
