@@ -1026,16 +1026,7 @@ Partial Public Class Form1
             End If
             props(p).resx = resx
             props(p).resy = resy
-            If color <> props(p).color Then
-                Dim page As Bitmap = Image.FromHbitmap(vimage.hBitmap)
-                If color = 1 Then
-                    createvimage_1bit(page, True)
-                ElseIf color = 8 Then
-                    createvimage_8bit(page, True)
-                Else
-                    createvimage_24bit(page, True)
-                End If
-            End If
+            If color <> props(p).color Then createvimage_bits(Image.FromHbitmap(vimage.hBitmap), color)
             keeppage()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Formatting", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1304,14 +1295,21 @@ Partial Public Class Form1
         g.DrawImage(img, New Rectangle(0, 0, img.Width, img.Height))
         draw(g)
         g.Dispose()
-        If props(p).color = 1 Then
-            createvimage_1bit(page, True)
-        ElseIf props(p).color = 8 Then
-            createvimage_8bit(page, True)
-        Else
-            createvimage_24bit(page, True)
-        End If
+        createvimage_bits(page, props(p).color)
         keeppage()
+    End Sub
+
+    ''' <summary>
+    ''' Makes vimage from a bitmap at 1, 8 or 24 bits; the bitmap is disposed.
+    ''' </summary>
+    Private Sub createvimage_bits(ByVal pageimage As Bitmap, ByVal bits As Integer)
+        If bits = 1 Then
+            createvimage_1bit(pageimage, True)
+        ElseIf bits = 8 Then
+            createvimage_8bit(pageimage, True)
+        Else
+            createvimage_24bit(pageimage, True)
+        End If
     End Sub
 
     ''' <summary>
@@ -1528,7 +1526,6 @@ Partial Public Class Form1
             MessageBox.Show("Incorrect page range.", "Print", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
-        printcopies = PrintDocument1.PrinterSettings.Copies
         printcounter = printfrompage
         Try
             PrintDocument1.Print()
