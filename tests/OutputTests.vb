@@ -49,9 +49,9 @@ Public Class OutputTests
             user.Perform(Sub() user.Form.PrintCurrentPageToolStripMenuItem.PerformClick())
             Assert.Equal(1, Printed(preview).Count)
             Assert.InRange(Printed(preview)(0), 0.3, 0.9)
+            ' Mono's print dialog refuses a range past the last page and asks again.
             Print(user, "OK", "5", "9")
             user.Answer("Print", "OK")
-            user.Perform(Sub() user.Form.PrintAllPagesToolStripMenuItem.PerformClick())
             Print(user, "Cancel")
             user.Perform(Sub() user.Form.PrintAllPagesToolStripMenuItem.PerformClick())
             Assert.Equal(1, Printed(preview).Count)

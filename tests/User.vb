@@ -12,9 +12,17 @@ Public Class User
     ''' <summary>Titles of the modal windows answered, in order.</summary>
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly answers As New Queue(Of Tuple(Of String, String, Action(Of Form)))
-    Private ReadOnly unexpected As New Dictionary(Of Form, Date)
+    ''' <summary>Each modal window on show, with when it showed.</summary>
+    Private ReadOnly met As New Dictionary(Of Form, Date)
+    ''' <summary>The windows answered that still show, with when they were answered.</summary>
+    Private ReadOnly answered As New Dictionary(Of Form, Date)
+    ''' <summary>The window on top at the last tick, and since when.</summary>
+    Private top As Form
+    Private since As Date
+    ''' <summary>What could not be answered, for Perform to report.</summary>
+    Private ReadOnly failures As New List(Of String)
     Private Shared ReadOnly shown As New List(Of Form)
-    Private WithEvents Timer1 As New Timer With {.Interval = 100}
+    Private WithEvents Timer1 As New Timer With {.Interval = 50}
 
     ''' <summary>Starts the program, answering its demo notice.</summary>
     Public Sub New()
@@ -27,7 +35,7 @@ Public Class User
 
     ''' <summary>
     ''' The next modal window titled title is answered: typing runs on it first, then button is
-    ''' clicked.
+    ''' clicked. With button Nothing, typing alone answers it.
     ''' </summary>
     Public Sub Answer(ByVal title As String, ByVal button As String, Optional ByVal typing As Action(Of Form) = Nothing)
         answers.Enqueue(Tuple.Create(title, button, typing))
@@ -42,7 +50,10 @@ Public Class User
                               End Sub)
     End Sub
 
-    ''' <summary>Runs what the user does and waits until every answer given was used.</summary>
+    ''' <summary>
+    ''' Runs what the user does and waits until every answer given was used; fails when one was
+    ''' not, or a window could not be answered.
+    ''' </summary>
     Public Sub Perform(ByVal action As Action)
         action()
         Dim until As Date = Now.AddSeconds(20)
@@ -51,7 +62,9 @@ Public Class User
             Threading.Thread.Sleep(20)
         Loop
         Application.DoEvents()
-        Assert.Empty(answers.Select(Function(a) a.Item1))
+        failures.AddRange(answers.Select(Function(a) "never shown: " & a.Item1))
+        answers.Clear()
+        Assert.Empty(failures)
     End Sub
 
     ''' <summary>Raises a mouse click on a control, as the mouse does.</summary>
@@ -86,28 +99,87 @@ Public Class User
         Return list
     End Function
 
+    ''' <summary>
+    ''' Answers the window on top, the modal one that showed last and was not answered, from the
+    ''' tick after it came on top. An answered window may show on while it closes, or stay open
+    ''' over a window of its own and then ask again. Nothing here may throw: Mono's timer never
+    ''' ticks again after a Tick that threw.
+    ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
-        ' The window on top: the last modal one still showing.
-        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(w) w.Modal AndAlso w.Visible)
-        If f Is Nothing Then Exit Sub
-        ' Mono's finalizer of a dialog lays out the form that owned it from the finalizer thread,
-        ' which fails there and ends the test run: the dialogs are kept until the run ends.
-        If Not shown.Contains(f) Then shown.Add(f)
-        If answers.Count > 0 AndAlso f.Text = answers.Peek().Item1 Then
-            Dim a = answers.Dequeue()
-            Seen.Add(a.Item1)
-            If a.Item3 IsNot Nothing Then a.Item3.Invoke(f)
-            Press(CType(All(f).First(Function(c) TypeOf c Is Button AndAlso c.Text = a.Item2), Button))
-            Exit Sub
-        End If
-        ' A window nobody expected is noted and cancelled, so that the test fails instead of waiting
-        ' for ever.
-        If Not unexpected.ContainsKey(f) Then unexpected(f) = Now
-        If Now > unexpected(f).AddSeconds(3) Then
-            Dim message As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            Seen.Add("unexpected " & f.Text & If(message Is Nothing, "", ": " & CStr(message.GetValue(f))))
-            Press(All(f).OfType(Of Button)().OrderBy(Function(b) If(b.Text = "Cancel" Or b.Text = "No", 0, 1)).First())
-        End If
+        Try
+            Dim showing As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(w) w.Modal AndAlso w.Visible).ToList()
+            For Each w As Form In showing.Where(Function(s) Not met.ContainsKey(s))
+                ' Mono's finalizer of a dialog lays out the form that owned it from the finalizer
+                ' thread, which fails there and ends the test run: the dialogs are kept until the
+                ' run ends.
+                If Not shown.Contains(w) Then shown.Add(w)
+                ' Mono shows a file dialog's one window each time it is asked: each showing is new.
+                met(w) = Now
+                AddHandler w.VisibleChanged, AddressOf Hidden
+                answered.Clear()
+            Next
+            Dim f As Form = showing.Where(Function(w) Not answered.ContainsKey(w)).OrderBy(Function(w) met(w)).LastOrDefault()
+            If f Is Nothing Then
+                ' One that stays open long after its answer did not take it.
+                For Each w As Form In answered.Keys.Where(Function(a) Now > answered(a).AddSeconds(10)).ToList()
+                    Fail(w, "still open after its answer")
+                    w.DialogResult = DialogResult.Cancel
+                    w.Hide()
+                Next
+                Exit Sub
+            End If
+            If f IsNot top Then
+                top = f
+                since = Now
+                Exit Sub
+            End If
+            Dim waited As Double = (Now - since).TotalSeconds
+            If answers.Count > 0 AndAlso f.Text = answers.Peek().Item1 Then
+                Dim a = answers.Peek()
+                Dim button As Button
+                Try
+                    If a.Item3 IsNot Nothing Then a.Item3.Invoke(f)
+                    button = If(a.Item2 Is Nothing, Nothing, All(f).OfType(Of Button).First(Function(c) c.Text = a.Item2))
+                Catch ex As Exception
+                    ' A window still being built is answered on a later tick.
+                    If waited > 10 Then answers.Dequeue() : Fail(f, a.Item2 & ": " & ex.Message)
+                    Exit Sub
+                End Try
+                answers.Dequeue()
+                Seen.Add(a.Item1)
+                answered(f) = Now
+                top = Nothing
+                If button IsNot Nothing Then Press(button)
+            ElseIf waited > 3 Then
+                ' A window nobody expected is cancelled, so that the test fails instead of waiting
+                ' for ever.
+                Dim message As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Seen.Add("unexpected " & f.Text & If(message Is Nothing, "", ": " & CStr(message.GetValue(f))))
+                Fail(f, "unexpected")
+            End If
+        Catch ex As Exception
+            failures.Add(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Hidden(ByVal sender As Object, ByVal e As EventArgs)
+        Dim f As Form = CType(sender, Form)
+        If f.Visible Then Exit Sub
+        RemoveHandler f.VisibleChanged, AddressOf Hidden
+        met.Remove(f)
+        answered.Remove(f)
+    End Sub
+
+    ''' <summary>Notes what went wrong with a window and closes it, with Cancel or No where it has them.</summary>
+    Private Sub Fail(ByVal f As Form, ByVal what As String)
+        failures.Add(f.Text & ": " & what)
+        answered(f) = Now
+        top = Nothing
+        Try
+            Press(All(f).OfType(Of Button)().First(Function(b) b.Text = "Cancel" Or b.Text = "No"))
+        Catch ex As Exception
+            f.DialogResult = DialogResult.Cancel
+        End Try
     End Sub
 
     ''' <summary>
@@ -120,6 +192,10 @@ Public Class User
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Timer1.Stop()
+        ' A window that a failed test left open would stand in front of the next test's windows.
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(w) w.Modal AndAlso w.Visible).ToList()
+            f.Dispose()
+        Next
         Form.Close()
         Application.DoEvents()
     End Sub
