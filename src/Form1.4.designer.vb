@@ -1599,6 +1599,7 @@ Partial Class Form1
         'Form1
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.AutoScale = False
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(962, 712)
         Me.Controls.Add(Me.LabelStop)

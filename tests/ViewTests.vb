@@ -30,6 +30,39 @@ Public Class ViewTests
         End Using
     End Sub
 
+    ''' <summary>Where a control shows on the screen.</summary>
+    Private Shared Function OnScreen(ByVal c As Control) As Rectangle
+        Return c.Parent.RectangleToScreen(c.Bounds)
+    End Function
+
+    ''' <summary>
+    ''' Under Mono too the window shows as designed: the side buttons and Page Information beside
+    ''' the page in every view, and the strip's x inside the strip, where a mouse click hides it.
+    ''' </summary>
+    <Fact>
+    Public Sub SideControlsShowBesideThePage()
+        Using user As New User
+            OpenTests.OpenFile(user, Pages.SevenPages())
+            With user.Form
+                For Each view As ToolStripMenuItem In { .ActualSizeToolStripMenuItem, .SizetoFitToolStripMenuItem, .SizetoWidthToolStripMenuItem}
+                    view.PerformClick()
+                    For Each side As Control In .PanelOptions.Controls.Cast(Of Control).Concat({ .GroupBox1})
+                        Assert.True(OnScreen(side).Right <= OnScreen(.Panel1).Left, side.Text & " under the page")
+                    Next
+                    Assert.InRange(.LabelInfo.Right, 0, .GroupBox1.Width)
+                Next
+                Dim x As Rectangle = OnScreen(.ButtonCloseThumbs)
+                Assert.True(OnScreen(.GroupBoxThumbnails).Contains(x))
+                Pages.Run("xdotool", "mousemove " & x.X + x.Width \ 2 & " " & x.Y + x.Height \ 2 & " click 1")
+                Dim until As Date = Now.AddSeconds(20)
+                Do While .GroupBoxThumbnails.Visible And Now < until
+                    Application.DoEvents()
+                Loop
+                Assert.False(.GroupBoxThumbnails.Visible)
+            End With
+        End Using
+    End Sub
+
     <Fact>
     Public Sub NavigationControlsShowTheirPages()
         Using user As New User
