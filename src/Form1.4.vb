@@ -630,6 +630,7 @@ Partial Public Class Form1
             startpoint = Me.PictureBox2.PointToScreen(pictureScreen)
             pictureScreen = New Point(e.X, e.Y)
             endpoint = Me.PictureBox2.PointToScreen(pictureScreen)
+            rect.Size = New Size(0, 0)
             Exit Sub
         End If
         ' With no current rectangle the box is only repainted; otherwise checkredactionstatus

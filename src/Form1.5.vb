@@ -54,8 +54,9 @@ Partial Public Class Form1
         Dim tempy As Integer
         Try
             Application.DoEvents()
-            lastMousex = e.X
-            lastMouseY = e.Y
+            ' In screen coordinates, as startpoint is.
+            lastMousex = PictureBox2.PointToScreen(e.Location).X
+            lastMouseY = PictureBox2.PointToScreen(e.Location).Y
 
             If lastMousex < startpoint.X Then
                 rect.X = lastMousex
@@ -267,7 +268,7 @@ Partial Public Class Form1
                     ' This is where you would want to do the actual 
                     t = (height - i - 1) * vimage.BuffWidth
                     ' processing of the input data.
-                    CopyData(memptr + t, pptr + k, width / 8)
+                    CopyData(memptr + t, pptr + k, (width + 7) \ 8)
                 Next
             ElseIf pageimage.PixelFormat = PixelFormat.Format8bppIndexed Then
                 bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format8bppIndexed)

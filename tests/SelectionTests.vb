@@ -92,18 +92,50 @@ Public Class SelectionTests
                 .ToolStripMenuItemWhiteFlood.PerformClick()
             End With
             Using page As Bitmap = Pages.Picture(EditTests.SaveAll(user, "cleaned.tif"), 0)
-                Assert.Equal(Color.White.ToArgb(), page.GetPixel(5, 100).ToArgb())
-                Assert.Equal(Color.White.ToArgb(), page.GetPixel(195, 195).ToArgb())
+                Dim edges = Enumerable.Range(0, 850).Select(Function(x) New Point(x, 0)).Concat(Enumerable.Range(0, 850).Select(Function(x) New Point(x, 199))).
+                                Concat(Enumerable.Range(0, 200).Select(Function(y) New Point(0, y))).Concat(Enumerable.Range(0, 200).Select(Function(y) New Point(849, y)))
+                Assert.Empty(edges.Where(Function(e) page.GetPixel(e.X, e.Y).ToArgb() <> Color.White.ToArgb()))
                 Assert.Equal(Color.Black.ToArgb(), page.GetPixel(80, 80).ToArgb())
             End Using
         End Using
     End Sub
 
-    ''' <summary>A page in a black frame, with a black block inside it at 60 to 100 and one at 120 to 160.</summary>
+    ''' <summary>
+    ''' A drag of more than 7 pixels each way is a selection and a click is none, wherever the picture
+    ''' sits on the screen: the drags are as long as the picture's distance from the screen's top or
+    ''' left edge, less 4.
+    ''' </summary>
+    <Fact>
+    Public Sub DragsSelectAndClicksDoNot()
+        Using user As New User
+            OpenTests.OpenFile(user, Framed())
+            With user.Form
+                .ToolStripButtonFit.PerformClick()
+                Dim origin As Point = .PictureBox2.PointToScreen(Point.Empty)
+                Dim scale As Single = CSng(TIFF_FixIT.img.Width / .PictureBox2.Image.Width)
+                For Each length As Size In {New Size(20, origin.Y - 4), New Size(origin.X - 4, 20)}
+                    .ToolStripMenuItemBlack.PerformClick()
+                    Drag(user, New PointF(2, 2), New PointF(2 + length.Width * scale, 2 + length.Height * scale))
+                    Assert.True(.ContextMenuConfirmTripple.Visible)
+                    .ContextMenuConfirmTripple.Close()
+                    .ToolStripMenuItemBlack.PerformClick()
+                    user.Click(.PictureBox2)
+                    Assert.False(.ContextMenuConfirmTripple.Visible)
+                    Assert.Equal(Cursors.Default, .PictureBox2.Cursor)
+                Next
+                Assert.Equal(1, user.Field("lastrect2"))
+            End With
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An 850 pixel wide page in a black frame, with a black block inside it at 60 to 100 and one at
+    ''' 120 to 160. A row of 850 pixels ends in part of a byte.
+    ''' </summary>
     Public Shared Function Framed() As String
-        Return Pages.Drawn("framed", 200, 200, Sub(g)
-                                                   g.FillRectangle(Brushes.Black, 0, 0, 200, 200)
-                                                   g.FillRectangle(Brushes.White, 20, 20, 160, 160)
+        Return Pages.Drawn("framed", 850, 200, Sub(g)
+                                                   g.FillRectangle(Brushes.Black, 0, 0, 850, 200)
+                                                   g.FillRectangle(Brushes.White, 20, 20, 810, 160)
                                                    g.FillRectangle(Brushes.Black, 60, 60, 40, 40)
                                                    g.FillRectangle(Brushes.Black, 120, 120, 40, 40)
                                                End Sub)
