@@ -82,11 +82,11 @@ Partial Public Class Form1
         Dim openkey As Microsoft.Win32.RegistryKey
         Dim waterkey As Microsoft.Win32.RegistryKey
         Dim servicekey As Microsoft.Win32.RegistryKey
+        Dim appscreenheight As Integer
+        Dim appscreenwidth As Integer
+        Dim arg As String
+        Dim s1 As String
         Try
-            Dim appscreenheight As Integer
-            Dim appscreenwidth As Integer
-            Dim arg As String
-            Dim s1 As String
             appname = "TIFF FixIT "
             Me.Text = "TIFF FixIT " & Application.ProductVersion.Substring(0, 4)
             frmMain = Me
@@ -132,6 +132,11 @@ Partial Public Class Form1
             lastannotationposistion = openkey.GetValue("AnnotationPosition", 0)
             lastannotationsize = openkey.GetValue("AnnotationSize", 1)
             openkey.Close()
+        Catch ex3 As Exception
+            ' A stored value that cannot be read leaves it and the settings after it at their
+            ' defaults, and the start goes on.
+        End Try
+        Try
             'get screen resolution
             screenwidth = Screen.PrimaryScreen.Bounds.Width
             screenheight = Screen.PrimaryScreen.Bounds.Height
@@ -232,6 +237,7 @@ Partial Public Class Form1
             ListBox1.Top = -200
             LabelInfo.Visible = False
             ButtonRestore.Enabled = False
+            FileToolStripMenuItem_Click(Me, EventArgs.Empty)
             s1 = "Please ensure that effected"
             s1 = s1 & vbCrLf & "files are safely backed up!"
             Label1.Text = s1

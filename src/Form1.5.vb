@@ -561,6 +561,7 @@ Partial Public Class Form1
             ToolStripButtonFit.Enabled = True
             ToolStripButtonZoomin.Enabled = True
             ToolStripButtonZoomout.Enabled = True
+            FileToolStripMenuItem_Click(Me, EventArgs.Empty)
             openpage(0, True)
             If thumbsenabled Then createthumbnails(0)
             Return 0
@@ -725,9 +726,14 @@ Partial Public Class Form1
         If lastrect2 >= 0 Then checkredactionstatus()
     End Sub
 
+    ''' <summary>
+    ''' Saving, printing and converting need an open file. Greyed, their shortcuts do nothing too, so
+    ''' this runs at the start and when a file opens as well.
+    ''' </summary>
     Private Sub FileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileToolStripMenuItem.Click
         Dim fileopen As Boolean = ListBox1.Items.Count > 0
         SaveAsToolStripMenuItem.Enabled = fileopen
+        SaveAsAllPagesTIFFToolStripMenuItem.Enabled = fileopen
         SaveAsToolStripMenuItemAlt.Enabled = fileopen
         PrintToolStripMenuItemA.Enabled = fileopen
         PrintToolStripMenuItemB.Enabled = fileopen

@@ -18,7 +18,8 @@ Public Module ModuleGlobal
     Public frmMain As Form1
     Public img As Bitmap
     Public rcode As Integer
-    Public demoversion As Boolean
+    ' Demo mode holds from the start until checklicense accepts a code.
+    Public demoversion As Boolean = True
     Public annotationtext As String
     Public lastannotationposistion As Integer
     Public lastannotationsize As Integer

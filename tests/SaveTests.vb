@@ -1,7 +1,7 @@
 ''' <summary>Save All Pages, Save Range of Pages and the DEMO page.</summary>
 Public Class SaveTests
 
-    Private Const DemoPage As String = "1700 x 2200, 1 bit, CCITT Group 4, 200 x 200"
+    Public Const DemoPage As String = "1700 x 2200, 1 bit, CCITT Group 4, 200 x 200"
 
     Private Shared Function Target(ByVal name As String) As String
         Dim file As String = IO.Path.Combine(Pages.Folder, name)

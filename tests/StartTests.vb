@@ -23,6 +23,24 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Demo mode holds whatever is stored: with a setting that cannot be read, the DEMO notice
+    ''' shows and a saved file ends with the DEMO page.
+    ''' </summary>
+    <Fact>
+    Public Sub DemoModeHoldsWhateverIsStored()
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Key).SetValue("AnnotationPosition", "x")
+        Try
+            Using user As New User
+                Assert.Equal({"DEMO Version"}, user.Seen)
+                OpenTests.OpenFile(user, Pages.SevenPages())
+                Assert.Equal(SaveTests.DemoPage, Pages.Describe(EditTests.SaveAll(user, "demo.tif")).Last())
+            End Using
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(Key).DeleteValue("AnnotationPosition")
+        End Try
+    End Sub
+
     ''' <summary>Starts the program itself, as ./run.sh does.</summary>
     Private Shared Function Start(ByVal arguments As String, ByVal config As String) As Process
         Dim exe As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(StartTests).Assembly.Location), "TIFFFixIT.exe")

@@ -104,9 +104,30 @@ Public Class ViewTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Presses a key as the keyboard does in the program. The tests run the window with DoEvents,
+    ''' which under Mono hands no key to the menus' shortcuts, so the key goes where the program's
+    ''' own message loop sends it.
+    ''' </summary>
+    Private Shared Sub Press(ByVal user As User, ByVal key As Keys)
+        Dim args() As Object = {Message.Create(user.Form.Handle, &H100, CType(key And Keys.KeyCode, IntPtr), IntPtr.Zero), key}
+        GetType(Form).GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(user.Form, args)
+    End Sub
+
+    ''' <summary>
+    ''' Saving, printing and converting need an open file: greyed without one, and their keys do
+    ''' nothing either. Ctrl+O, pressed after them, still opens.
+    ''' </summary>
     <Fact>
     Public Sub FileMenuNeedsAnOpenFile()
         Using user As New User
+            user.Answer("Open File", "Cancel")
+            user.Perform(Sub()
+                             For Each key As Keys In {Keys.Control Or Keys.P, Keys.Control Or Keys.S, Keys.Control Or Keys.O}
+                                 Press(user, key)
+                             Next
+                         End Sub)
+            Assert.Equal({"DEMO Version", "Open File"}, user.Seen)
             user.Form.FileToolStripMenuItem.PerformClick()
             Assert.False(user.Form.SaveAsToolStripMenuItem.Enabled Or user.Form.TIFF2PDFToolStripMenuItem.Enabled)
             OpenTests.OpenFile(user, Pages.SevenPages())
