@@ -808,11 +808,14 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Shows the page at a display position and builds the thumbnails again, after pages
-    ''' changed, moved, came in or went out.
+    ''' changed, moved, came in or went out. The strip stays where it is while it shows the page,
+    ''' else starts from the page before it; it stays full where there are pages enough.
     ''' </summary>
     Private Sub showpages(ByVal position As Integer)
         openpage(position, True)
-        If thumbsenabled Then createthumbnails(VScrollBar3.Value + 1)
+        Dim first As Integer = VScrollBar3.Value
+        If position < first Or position > first + 4 Then first = position - 1
+        If thumbsenabled Then createthumbnails(Math.Max(0, Math.Min(first, ListBox1.Items.Count - 5)) + 1)
     End Sub
 
     ''' <summary>
@@ -862,7 +865,7 @@ Partial Public Class Form1
             rcode = allocimage(vimage, props(p).imagewidth, props(p).imageheight, props(p).color)
             rcode = loadtifpagebyindex(file, vimage, index)
             tiffsetxyresolution(props(p).resx, props(p).resy, 2)
-            If rcode = 0 Then rcode = savetifpage(tempfolder & "page" & p & "_inserted.tif", vimage, 1, 0)
+            If rcode = 0 Then rcode = savetifpage(tempfolder & "page" & p & "_inserted.tif", vimage, props(p).tiffcompression, 0)
             If rcode <> 0 Then Throw New Exception("Error inserting the page.  " & rcode)
             IO.File.Copy(tempfolder & "page" & p & "_inserted.tif", tempfolder & "page" & p & ".tif", True)
             highestpage = p
@@ -902,7 +905,7 @@ Partial Public Class Form1
         End If
         ' CTRL held skips the confirmation, as the button's tooltip says.
         If (Control.ModifierKeys And Keys.Control) = 0 Then
-            If MessageBox.Show("Exclude page " & (currentpage + 1) & " from the document?", "Exclude Page", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
+            If MessageBox.Show("Exclude page " & (currentpage + 1) & " from the document?", "Exclude Page", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
         End If
         ListBox1.Items.RemoveAt(currentpage)
         pagechanged = True
@@ -1175,22 +1178,20 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The dark pixels of the page on show, looking at every step-th pixel of every step-th row,
-    ''' about a million in all; looked gives how many were looked at.
+    ''' The dark pixels of the page on show, looking at every stp-th pixel of every stp-th row,
+    ''' about a million in all; stp gives that step.
     ''' </summary>
-    Private Function darkpoints(ByRef looked As Integer) As List(Of Point)
+    Private Function darkpoints(ByRef stp As Integer) As List(Of Point)
         Dim w As Integer = img.Width, h As Integer = img.Height
         Dim data As BitmapData = img.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
         Dim pixels(data.Stride * h - 1) As Byte
         Runtime.InteropServices.Marshal.Copy(data.Scan0, pixels, 0, pixels.Length)
         img.UnlockBits(data)
-        Dim stp As Integer = Math.Max(1, CInt(Math.Sqrt(w * CDbl(h) / 1000000)))
+        stp = Math.Max(1, CInt(Math.Sqrt(w * CDbl(h) / 1000000)))
         Dim dark As New List(Of Point)
-        looked = 0
         For y As Integer = 0 To h - 1 Step stp
             For x As Integer = 0 To w - 1 Step stp
                 Dim i As Integer = y * data.Stride + x * 3
-                looked += 1
                 If CInt(pixels(i)) + pixels(i + 1) + pixels(i + 2) < 384 Then dark.Add(New Point(x, y))
             Next
         Next
@@ -1202,8 +1203,8 @@ Partial Public Class Form1
     ''' along which its dark pixels line up best in rows, as text lines and rules do.
     ''' </summary>
     Private Function measureskew() As Double
-        Dim looked As Integer
-        Dim dark As List(Of Point) = darkpoints(looked)
+        Dim stp As Integer
+        Dim dark As List(Of Point) = darkpoints(stp)
         Dim best As Double = 0, bestscore As Double = -1
         Dim margin As Integer = CInt(img.Width * Math.Tan(5 * Math.PI / 180)) + 1
         For tenth As Integer = -50 To 50
@@ -1477,15 +1478,42 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Shows the first page after the one on show with next to no dark pixels, at most one in a
-    ''' thousand; with none, the page on show stays.
+    ''' True when the page on show holds no mark wider or higher than a speck of dust, 1/30 inch: a
+    ''' white page, or one with a few specks, is blank; one with text on it is not. Dark pixels
+    ''' that touch, side by side or corner to corner, make one mark.
+    ''' </summary>
+    Private Function blankpage() As Boolean
+        Dim p As Integer = ListBox1.Items(currentpage)
+        Dim stp As Integer
+        Dim points As List(Of Point) = darkpoints(stp)
+        Dim dark As New HashSet(Of Point)(points)
+        Dim todo As New Stack(Of Point)
+        For Each first As Point In points
+            If Not dark.Remove(first) Then Continue For
+            Dim mark As New Rectangle(first, New Size(0, 0))
+            todo.Push(first)
+            Do While todo.Count > 0
+                Dim d As Point = todo.Pop()
+                mark = Rectangle.Union(mark, New Rectangle(d, New Size(0, 0)))
+                If mark.Width * 30 > props(p).resx Or mark.Height * 30 > props(p).resy Then Return False
+                For dy As Integer = -stp To stp Step stp
+                    For dx As Integer = -stp To stp Step stp
+                        If dark.Remove(New Point(d.X + dx, d.Y + dy)) Then todo.Push(New Point(d.X + dx, d.Y + dy))
+                    Next
+                Next
+            Loop
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Shows the first blank page after the one on show; with none, the page on show stays.
     ''' </summary>
     Private Sub MoveToNextBlankPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToNextPlankPageToolStripMenuItem.Click
         Dim shown As Integer = currentpage
-        Dim looked As Integer
         For i As Integer = shown + 1 To ListBox1.Items.Count - 1
             openpage(i, False)
-            If darkpoints(looked).Count * 1000 <= looked Then
+            If blankpage() Then
                 openpage(i, True)
                 Exit Sub
             End If

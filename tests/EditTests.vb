@@ -66,15 +66,28 @@ Public Class EditTests
         Dim one As String = IO.Path.Combine(Pages.Folder, "one.tif")
         Using user As New User
             OpenTests.OpenFile(user, Pages.SevenPages())
-            user.Click(user.Form.Page2)
-            user.Answer("Exclude Page", "No")
-            user.Perform(Sub() user.Form.ButtonExcludePage.PerformClick())
-            Assert.Equal(7, user.Form.ListBox1.Items.Count)
-            user.Answer("Exclude Page", "Yes")
-            user.Perform(Sub() user.Form.ExcludePageToolStripMenuItem.PerformClick())
-            Assert.Equal("0,2,3,4,5,6", Order(user))
-            Assert.Contains("Page    2 of 6    (3)", user.Form.LabelInfo.Text)
-            Assert.Equal(7, Pages.Describe(SaveAll(user, "excluded.tif")).Count)
+            With user.Form
+                .LastPageToolStripMenuItem.PerformClick()
+                ' Only Yes excludes: not No, nor the close box, which answers neither.
+                user.Answer("Exclude Page", "No")
+                user.Perform(Sub() .ButtonExcludePage.PerformClick())
+                user.Answer("Exclude Page", Nothing, Sub(f) f.Close())
+                user.Perform(Sub() .ButtonExcludePage.PerformClick())
+                Assert.Equal(7, .ListBox1.Items.Count)
+                user.Answer("Exclude Page", "Yes")
+                user.Perform(Sub() .ExcludePageToolStripMenuItem.PerformClick())
+                ' The strip is full, up to the page now last, which the marker frames.
+                Assert.Equal("Pages 2 - 6", .Label3.Text)
+                Assert.Equal({"2", "3", "4", "5", "6"}, { .LabelPage1, .LabelPage2, .LabelPage3, .LabelPage4, .LabelPage5}.Select(Function(l) l.Text))
+                Assert.True({ .Page1, .Page2, .Page3, .Page4, .Page5}.All(Function(slot) slot.Image IsNot Nothing))
+                Assert.Equal(.Page5.Top - 2, .marker2.Top)
+                user.Click(.Page2)
+                user.Answer("Exclude Page", "Yes")
+                user.Perform(Sub() .ExcludePageToolStripMenuItem.PerformClick())
+                Assert.Equal("0,1,3,4,5", Order(user))
+                Assert.Contains("Page    3 of 5    (4)", .LabelInfo.Text)
+            End With
+            Assert.Equal(6, Pages.Describe(SaveAll(user, "excluded.tif")).Count)
             IO.File.Delete(one)
             Pages.Run("tiffcp", Pages.SevenPages() & ",0 " & one)
             OpenTests.OpenFile(user, one)
@@ -141,12 +154,15 @@ Public Class EditTests
             Assert.Contains("Size     120 x 160", user.Form.LabelInfo.Text)
             ' An inserted page goes back to the page as it was inserted.
             user.AnswerFile("Insert Page", "Open", seven)
-            user.Answer("Select Page", "OK", Sub(f) CType(f, TIFF_FixIT.FormPages).TextBoxPage.Text = "3")
+            user.Answer("Select Page", "OK", Sub(f) CType(f, TIFF_FixIT.FormPages).TextBoxPage.Text = "2")
             user.Perform(Sub() user.Form.ButtonInsertPage.PerformClick())
             user.Form.ButtonInvert.PerformClick()
             user.Form.RestorePageToolStripMenuItem.PerformClick()
+            ' It keeps its compression, LZW, as well.
+            Assert.Contains("TIFF     5 ", user.Form.LabelInfo.Text)
             Dim saved As String = SaveAll(user, "restored.tif")
-            Using a As Bitmap = Pages.Picture(seven, 2), b As Bitmap = Pages.Picture(saved, 0), c As Bitmap = Pages.Picture(seven, 0), d As Bitmap = Pages.Picture(saved, 1)
+            Assert.Equal(Pages.Describe(seven)(1), Pages.Describe(saved)(0))
+            Using a As Bitmap = Pages.Picture(seven, 1), b As Bitmap = Pages.Picture(saved, 0), c As Bitmap = Pages.Picture(seven, 0), d As Bitmap = Pages.Picture(saved, 1)
                 For y As Integer = 0 To 159 Step 4
                     For x As Integer = 0 To 119 Step 4
                         Assert.Equal(a.GetPixel(x, y), b.GetPixel(x, y))

@@ -174,19 +174,29 @@ Public Class MarkTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A letter page with one line of 16 point text, under 1 dark pixel in 1000, is not blank; a white
+    ''' one with four specks is.
+    ''' </summary>
     <Fact>
     Public Sub FindsTheNextBlankPage()
         Dim seven As String = Pages.SevenPages()
         Dim target As String = IO.Path.Combine(Pages.Folder, "withblank.tif")
+        Dim text As String = Pages.Drawn("textline", 850, 1100, Sub(g) g.DrawString("Not a blank page", New Font(FontFamily.GenericSansSerif, 16), Brushes.Black, 100, 100))
+        Dim specks As String = Pages.Drawn("specks", 850, 1100, Sub(g)
+                                                                    For Each x As Integer In {100, 300, 500, 700}
+                                                                        g.FillRectangle(Brushes.Black, x, x + 100, 2, 2)
+                                                                    Next
+                                                                End Sub)
         IO.File.Delete(target)
-        Pages.Run("tiffcp", seven & ",0 " & Pages.Drawn("blank", 120, 160, Sub(g) g.Clear(Color.White)) & " " & seven & ",2 " & target)
+        Pages.Run("tiffcp", seven & ",0 " & text & " " & specks & " " & seven & ",2 " & target)
         Using user As New User
             OpenTests.OpenFile(user, target)
             user.Form.MoveToNextPlankPageToolStripMenuItem.PerformClick()
-            Assert.Contains("Page    2 of 3", user.Form.LabelInfo.Text)
+            Assert.Contains("Page    3 of 4", user.Form.LabelInfo.Text)
             user.Answer("Find Blank Page", "OK")
             user.Perform(Sub() user.Form.MoveToNextPlankPageToolStripMenuItem.PerformClick())
-            Assert.Contains("Page    2 of 3", user.Form.LabelInfo.Text)
+            Assert.Contains("Page    3 of 4", user.Form.LabelInfo.Text)
         End Using
     End Sub
 
