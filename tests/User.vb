@@ -116,6 +116,7 @@ Public Class User
                 ' Mono shows a file dialog's one window each time it is asked: each showing is new.
                 met(w) = Now
                 AddHandler w.VisibleChanged, AddressOf Hidden
+                ' An answered window still showing when another shows did not close: it asks again.
                 answered.Clear()
             Next
             Dim f As Form = showing.Where(Function(w) Not answered.ContainsKey(w)).OrderBy(Function(w) met(w)).LastOrDefault()
