@@ -28,10 +28,11 @@ xvfb=$!
 sleep 2
 openbox >/dev/null 2>&1 &
 wm=$!
-# The tests' own registry, settings and temp folder.
+# The tests' own registry, settings and temp folder, empty at each run.
 home=$(mktemp -d)
 trap 'kill $wm $xvfb 2>/dev/null; rm -rf "$home"' EXIT
-export HOME="$home" XDG_CONFIG_HOME="$home/.config" MONO_IOMAP=all
+mkdir "$home/tmp"
+export HOME="$home" XDG_CONFIG_HOME="$home/.config" TMPDIR="$home/tmp" MONO_IOMAP=all
 set +e
 mono "$runner" tests/bin/Release/net48/TIFFFixIT.Tests.dll -parallel none -noshadow -noappdomain | tee "$home/out.txt"
 status=${PIPESTATUS[0]}

@@ -98,9 +98,11 @@ Public Class OutputTests
         Dim seven As String = Pages.SevenPages()
         Dim target As String = IO.Path.Combine(Pages.Folder, "appended.tif")
         Dim names As String = """" & seven & """ """ & Pages.Folder & "/page5.tif"" """ & Pages.Folder & "/page3.tif"""
+        Dim text As String = IO.Path.Combine(Pages.Folder, "notatiff.tif")
+        IO.File.WriteAllText(text, "not a TIFF")
         IO.File.Delete(target)
         Using user As New User
-            user.AnswerFile("Append Files", "Open", names & " """ & Pages.Folder & "/notatiff.tif""")
+            user.AnswerFile("Append Files", "Open", names & " """ & text & """")
             user.Answer("Append Files", "OK")
             user.Perform(Sub() user.Form.AppendFilesToolStripMenuItem.PerformClick())
             Assert.Equal({"DEMO Version", "Append Files", "Append Files"}, user.Seen)

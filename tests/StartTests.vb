@@ -80,6 +80,7 @@ Public Class StartTests
     <Fact>
     Public Sub FileOnTheCommandLineOpens()
         Dim file As String = IO.Path.Combine(Pages.Folder, "red.tif")
+        IO.Directory.CreateDirectory(Pages.Folder)
         Using red As New Bitmap(200, 300)
             Graphics.FromImage(red).Clear(Color.Red)
             red.Save(file, Imaging.ImageFormat.Tiff)
