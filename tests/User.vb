@@ -163,6 +163,7 @@ Public Class User
         End Try
     End Sub
 
+    ''' <summary>Forgets a window's showing, and its answer, when it hides.</summary>
     Private Sub Hidden(ByVal sender As Object, ByVal e As EventArgs)
         Dim f As Form = CType(sender, Form)
         If f.Visible Then Exit Sub
