@@ -54,6 +54,8 @@ Partial Public Class Form1
             System.Windows.Forms.Application.DoEvents()
             Me.Cursor = Cursors.WaitCursor
             PictureBox2.SizeMode = PictureBoxSizeMode.Normal
+            ' The image shown until now is released once the new one replaces it.
+            Dim shownimage As Image = PictureBox2.Image
             ' An image at 1 dpi or less that is narrower than the panel is shown at its pixel
             ' size, without scaling.
             If rez_x <= 1 And img.Width < Panel1.Width Then
@@ -67,6 +69,7 @@ Partial Public Class Form1
                 PictureBox2.Height = hh
                 PictureBox2.Image = img.GetThumbnailImage(ww, hh, Nothing, System.IntPtr.Zero)
             End If
+            If shownimage IsNot Nothing Then shownimage.Dispose()
             PictureBox2.Visible = True
             ' These are the ratios of the displayed size to the thumbnail size, used to map
             ' between the two.

@@ -151,9 +151,12 @@ Partial Public Class Form1
     End Function
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        ' The base lays out the docked and anchored controls and raises Resize, whose handler
+        ' runs resizewindow at once.
+        MyBase.OnResize(e)
         Invalidate() ' Makes the form repaint itself.
-        ' Resizing is deferred to the timer tick instead of running on every resize event. The
-        ' tick stops the timer, so resizewindow runs once per tick.
+        ' The timer tick runs resizewindow once more, after the resize. The tick stops the
+        ' timer, so it runs once per tick.
         Timer1.Start()
     End Sub
 

@@ -21,11 +21,17 @@ Public Class ViewTests
                 Assert.Equal("Actual Size", .ToolStripStatusLabelSize.Text)
                 ' 120 pixels at 200 dpi at a scale of 1, less the 2 the box keeps.
                 Assert.Equal(58, .PictureBox2.Width)
+                Dim shown As Image = .PictureBox2.Image
                 .ToolStripButtonZoomin.PerformClick()
                 Assert.Equal(73, .PictureBox2.Width)
                 Assert.Equal("zoom", .ToolStripStatusLabelSize.Text)
+                ' The picture shown before the step is released: a released image has no size.
+                Assert.Throws(Of ArgumentException)(Function() shown.Width)
                 .ZoomOutToolStripMenuItem.PerformClick()
                 Assert.Equal(58, .PictureBox2.Width)
+                ' A resize lays the page's panel out at once, not only at the timer's next tick.
+                .Width -= 100
+                Assert.Equal(.Width - 315 - 16, .Panel1.Width)
             End With
         End Using
     End Sub
