@@ -30,7 +30,7 @@ Partial Public Class Form1
         Try
             openkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Daldanor Inc\TIFF FixIT", True)
             If openkey Is Nothing Then
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Daldanor Inc\TIFF FixIT")
+                openkey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Daldanor Inc\TIFF FixIT")
             End If
             openkey.Close()
             Application.DoEvents()
@@ -109,6 +109,8 @@ Partial Public Class Form1
                 openkey.Close()
                 Application.DoEvents()
                 openkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Daldanor Inc\TIFF FixIT", True)
+            Else
+                waterkey.Close()
             End If
             ' Any value other than size_width or size_fit, including a missing one, selects Actual
             ' Size.
@@ -259,6 +261,9 @@ Partial Public Class Form1
             FormWarning.Visible = False
         Catch ex10 As Exception
             Beep()
+            ' The program cannot work without the rest of the start, the temp folder above all.
+            MessageBox.Show(ex10.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End
         End Try
 
     End Sub
@@ -636,6 +641,7 @@ Partial Public Class Form1
 
             showinformation()
         Catch ex1 As Exception
+            MessageBox.Show(ex1.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
         End Try
     End Function
 

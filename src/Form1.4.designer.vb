@@ -411,7 +411,7 @@ Partial Class Form1
         '
         'Page1
         '
-        Me.Page1.Location = New System.Drawing.Point(48, 16)
+        Me.Page1.Location = New System.Drawing.Point(8, 16)
         Me.Page1.Name = "Page1"
         Me.Page1.Size = New System.Drawing.Size(120, 120)
         Me.Page1.TabIndex = 11

@@ -135,6 +135,7 @@ Partial Public Class Form1
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
         End Try
     End Function
     '
@@ -477,6 +478,7 @@ Partial Public Class Form1
                     xx = sourcefile & " file does not exist. Please try next file."
                 End If
                 MessageBox.Show(xx, "Open File", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                recentfile_off = 0
                 Exit Try
             End If
             result = openfile2()
