@@ -28,25 +28,15 @@ Imports System.Deployment.Application
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' InitializeComponent has to run first: until it does, every WithEvents control field below is
-    ''' Nothing, and their Handles-bound events are not wired.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
 
-    ''' <summary>
-    ''' The debugger steps over this method, since it is marked as non-user code.
-    ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Managed components are released only on an explicit Dispose, not from the finalizer. The
-        ' components container is Nothing when the designer added none.
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
-        ' The base call runs on both paths, so the window handle is always released.
         MyBase.Dispose(disposing)
     End Sub
 
@@ -55,11 +45,6 @@ Partial Public Class Form1
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Because these fields are WithEvents, assigning a different control to one moves every
-    ''' Handles-bound handler to the new instance and detaches the old one. Setting a field to
-    ''' Nothing detaches its handlers.
-    ''' </summary>
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents Page1 As System.Windows.Forms.PictureBox
@@ -91,10 +76,6 @@ Partial Public Class Form1
     Friend WithEvents SaveFileDialog4 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents SaveFileDialog5 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
-    ''' <summary>
-    ''' A Windows Forms timer raises Tick on the UI thread. Its handler may touch controls directly,
-    ''' but the form does not respond while that handler runs.
-    ''' </summary>
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents SaveFileDialog6 As System.Windows.Forms.SaveFileDialog
@@ -120,15 +101,7 @@ Partial Public Class Form1
 
 #Region "Variables"
 
-    ''' <summary>
-    ''' Dim at class level declares Private fields. Integers start at 0, Booleans at False, and
-    ''' structures such as Point and Rectangle at all zeros, until they are assigned.
-    ''' </summary>
     Dim xx, yy As Integer
-    ''' <summary>
-    ''' Point is a structure, so both fields start at (0, 0) and copying one copies its value.
-    ''' Changing a copy leaves the field unchanged.
-    ''' </summary>
     Dim endpoint, startpoint As Point
     Dim rect As Rectangle
     Dim lastMousex, lastMouseY As Integer
@@ -137,28 +110,11 @@ Partial Public Class Form1
     Dim nrpages As Integer
     Dim currentpage As Integer
     Dim currentlistitem As Integer
-    ''' <summary>
-    ''' String fields start as Nothing. Calling a member such as Length or Substring on one before
-    ''' it is assigned throws NullReferenceException.
-    ''' </summary>
     Dim currentfile As String
-    ''' <summary>
-    ''' Image.GetFrameCount and Image.SelectActiveFrame take a FrameDimension to say which set of
-    ''' frames to count or select. This field stays Nothing until it is set.
-    ''' </summary>
     Dim oFDimension As System.Drawing.Imaging.FrameDimension
     Dim img_w, img_h As Integer
-    ''' <summary>
-    ''' A Single that has not been assigned is 0, and dividing by it gives Infinity or NaN instead
-    ''' of throwing. For example, 100 / 0.0F is Infinity, so a zero scale here shows up as a bad
-    ''' size rather than an error.
-    ''' </summary>
     Dim displayscale As Single
     Dim ww, hh As Integer
-    ''' <summary>
-    ''' A ListBox created in code is not visible unless it is added to a Controls collection, but
-    ''' its Items collection can still be used as a list. Until New is called the field is Nothing.
-    ''' </summary>
     Dim ListNextPrior As ListBox
     Dim ListRecentFiles As ListBox
     Dim currentnextprior As Integer
@@ -173,25 +129,12 @@ Partial Public Class Form1
     Dim lastwindowsize As Size
     Dim thumbnails_on As Boolean
     Dim regcode As String
-    ''' <summary>
-    ''' A Bitmap holds unmanaged GDI+ memory until Dispose is called. Pointing this field at a new
-    ''' Bitmap without disposing the old one leaves that memory to the finalizer.
-    ''' </summary>
     Dim pageimage As Bitmap
     Dim licensecode As String
     Dim tempfolder As String
     Dim highestpage As Integer
-    ''' <summary>
-    ''' Each of these three Bitmaps owns its own GDI+ memory, so each must be disposed separately
-    ''' when it is replaced.
-    ''' </summary>
     Dim watermarkbmp, watermarkbmp_transp, watermarkbmpsolid As Bitmap
     Dim watermarktext As String
-    ''' <summary>
-    ''' These form fields are Nothing until an instance is created. A form opened with Show is
-    ''' disposed when it is closed, so IsDisposed must be checked before reusing it. A form opened
-    ''' with ShowDialog is not disposed on close.
-    ''' </summary>
     Dim frmannotation As FormAnnotation
     Dim frmsave As FormSave
     Dim frmWatermark As FormWatermark
@@ -223,10 +166,6 @@ Partial Public Class Form1
     Private displaysize As String = "size_fit"
 #End Region
 
-    ''' <summary>
-    ''' A VB array bound is inclusive, so this holds 33001 slots with indices 0 to 33000. A page
-    ''' index above 33000 has no thumbnail slot.
-    ''' </summary>
     Private thumbs As Bitmap() = New Bitmap(33000) {}
     Private thumbsenabled As Boolean = True
 
@@ -234,9 +173,6 @@ Partial Public Class Form1
 
 
 
-    ''' <summary>
-    ''' This has the same inclusive bound as thumbs, giving 33001 entries with indices 0 to 33000.
-    ''' </summary>
     Public props As ModuleGlobal.Properties() = New ModuleGlobal.Properties(33000) {}
 
 
@@ -247,9 +183,6 @@ Partial Public Class Form1
 
 #Region "Globals"
 
-    ''' <summary>
-    ''' This has an inclusive bound of 999, so it holds 1000 rectangles with indices 0 to 999.
-    ''' </summary>
     Dim rect2(999) As Rectangle
     ''' <summary>
     ''' -1 lies below every valid rect2 index, so it can stand for "no rectangle stored yet".
