@@ -49,7 +49,7 @@ Partial Public Class Form1
 
 
     Private Sub PictureBox2_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
-        Dim tempXo As Point
+        Dim pictureorigin As Point
         Dim tempx As Integer
         Dim tempy As Integer
         Try
@@ -75,13 +75,13 @@ Partial Public Class Form1
                     If rect.Width > 7 And rect.Height > 7 Then
                         ' Screen position of the picture box origin. It is used to turn the screen
                         ' points below into picture box coordinates and to position the menu.
-                        tempXo = PictureBox2.PointToScreen(New Point(0, 0))
+                        pictureorigin = PictureBox2.PointToScreen(New Point(0, 0))
                         PictureBox2.Cursor = Cursors.Default
                         If MouseUpMethod = "clean" Or MouseUpMethod = "deskew" Then
                             ' Places the menu at the cursor, relative to the form's outer bounds
                             ' and 40 pixels higher. For example, e.X = 100, box origin X = 250 and
                             ' Me.Left = 200 give X = 150.
-                            ContextMenuConfirmCrop.Show(Me, New Point(e.X + tempXo.X - Me.Left, e.Y + tempXo.Y - Me.Top - 40))
+                            ContextMenuConfirmCrop.Show(Me, New Point(e.X + pictureorigin.X - Me.Left, e.Y + pictureorigin.Y - Me.Top - 40))
                             PictureBox2.Refresh()
                             PictureBox2.Cursor = Cursors.Default
                         ElseIf MouseUpMethod = "black" Or MouseUpMethod = "white" Then
@@ -103,15 +103,15 @@ Partial Public Class Form1
                             ' incremented.
                             lastrect2 = lastrect2 + 1
                             ' Stored in picture box coordinates, not screen coordinates.
-                            rect2(lastrect2).X = startpoint.X - tempXo.X
-                            rect2(lastrect2).Y = startpoint.Y - tempXo.Y
+                            rect2(lastrect2).X = startpoint.X - pictureorigin.X
+                            rect2(lastrect2).Y = startpoint.Y - pictureorigin.Y
                             rect2(lastrect2).Width = endpoint.X - startpoint.X
                             rect2(lastrect2).Height = endpoint.Y - startpoint.Y
                             rect2level(lastrect2) = If(MouseUpMethod = "black", 0, 255)
 
                             Application.DoEvents()
                             PictureBox2.Refresh()
-                            ContextMenuConfirmTripple.Show(Me, New Point(e.X + tempXo.X - Me.Left, e.Y + tempXo.Y - Me.Top - 40))
+                            ContextMenuConfirmTripple.Show(Me, New Point(e.X + pictureorigin.X - Me.Left, e.Y + pictureorigin.Y - Me.Top - 40))
                         End If
                     Else
                         PictureBox2.Refresh()
@@ -139,7 +139,7 @@ Partial Public Class Form1
         Dim encoders() As ImageCodecInfo
         Try
             encoders = ImageCodecInfo.GetImageEncoders()
-            For j = 0 To encoders.Length
+            For j = 0 To encoders.Length - 1
                 If encoders(j).MimeType = mimeType Then
                     Return encoders(j)
                 End If
@@ -256,36 +256,36 @@ Partial Public Class Form1
                 ' Get the pointer to the first row of the image data.
                 pptr = bmp.Scan0
                 ' For now, just assume there is only one plane.
-                If vimage.BuffWidth <> 0 Then freeimage(vimage)
-                ' Any previous buffer is freed first; a BuffWidth of 0 means none is allocated.
+                If vimage.buffwidth <> 0 Then freeimage(vimage)
+                ' Any previous buffer is freed first; a buffwidth of 0 means none is allocated.
                 ' The same rule applies before every allocimage call below.
                 rcode = allocimage(vimage, width, height, 1)
                 ' Source and destination row sizes can differ because of padding. Offsets are
-                ' therefore computed from bmp.Stride and BuffWidth separately.
+                ' therefore computed from bmp.Stride and buffwidth separately.
                 stride = bmp.Stride
-                memptr = vimage.Ibuff
+                memptr = vimage.ibuff
                 ' Rows are written bottom-up: bitmap row i goes to buffer row height - i - 1. With
                 ' height 100, row 0 lands in row 99.
                 For i = 0 To height - 1
-                    k = i * stride
-                    ' This is where you would want to do the actual 
-                    t = (height - i - 1) * vimage.BuffWidth
+                    ' This is where you would want to do the actual
                     ' processing of the input data.
+                    k = i * stride
+                    t = (height - i - 1) * vimage.buffwidth
                     CopyData(memptr + t, pptr + k, (width + 7) \ 8)
                 Next
             ElseIf pageimage.PixelFormat = PixelFormat.Format8bppIndexed Then
                 bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format8bppIndexed)
                 pptr = bmp.Scan0
                 ' For now, just assume there is only one plane.
-                If vimage.BuffWidth <> 0 Then freeimage(vimage)
+                If vimage.buffwidth <> 0 Then freeimage(vimage)
                 rcode = allocimage(vimage, width, height, 8)
                 stride = bmp.Stride
-                memptr = vimage.Ibuff
+                memptr = vimage.ibuff
                 For i = 0 To height - 1
-                    k = i * stride
-                    ' This is where you would want to do the actual 
-                    t = (height - i - 1) * vimage.BuffWidth
+                    ' This is where you would want to do the actual
                     ' processing of the input data.
+                    k = i * stride
+                    t = (height - i - 1) * vimage.buffwidth
                     CopyData(memptr + t, pptr + k, width)
                 Next
             Else
@@ -294,15 +294,15 @@ Partial Public Class Form1
                 ' Get the pointer to the first row of the image data.
                 pptr = bmp.Scan0
                 ' For now, just assume there is only one plane.
-                If vimage.BuffWidth <> 0 Then freeimage(vimage)
+                If vimage.buffwidth <> 0 Then freeimage(vimage)
                 rcode = allocimage(vimage, width, height, 24)
                 stride = bmp.Stride
-                memptr = vimage.Ibuff
+                memptr = vimage.ibuff
                 For i = 0 To height - 1
-                    k = i * stride
-                    ' This is where you would want to do the actual 
-                    t = (height - i - 1) * vimage.BuffWidth
+                    ' This is where you would want to do the actual
                     ' processing of the input data.
+                    k = i * stride
+                    t = (height - i - 1) * vimage.buffwidth
                     CopyData(memptr + t, pptr + k, width * 3)
                 Next
             End If
@@ -327,7 +327,6 @@ Partial Public Class Form1
         Dim stride As Integer
         Dim width As Integer
         Dim height As Integer
-        Dim IntPtr1 As IntPtr
         Dim Nodither As Integer
 
         Try
@@ -339,15 +338,15 @@ Partial Public Class Form1
             bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
             pptr = bmp.Scan0
             ' For now, just assume there is only one plane.
-            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+            If vimage2.buffwidth <> 0 Then freeimage(vimage2)
             rcode = allocimage(vimage2, width, height, 24)
             stride = bmp.Stride
-            memptr = vimage2.Ibuff
+            memptr = vimage2.ibuff
             For i = 0 To height - 1
-                k = i * stride
-                ' This is where you would want to do the actual 
-                t = (height - i - 1) * vimage2.BuffWidth
+                ' This is where you would want to do the actual
                 ' processing of the input data.
+                k = i * stride
+                t = (height - i - 1) * vimage2.buffwidth
                 CopyData(memptr + t, pptr + k, width * 3)
             Next
             pageimage.UnlockBits(bmp)
@@ -357,8 +356,7 @@ Partial Public Class Form1
             If deletebmp Then pageimage.Dispose()
             '24 bit to 8 bit conversion
             '' Convert 8-bit to 1-bit
-            IntPtr1 = Nothing
-            If vimage3.BuffWidth <> 0 Then freeimage(vimage3)
+            If vimage3.buffwidth <> 0 Then freeimage(vimage3)
             rcode = allocimage(vimage3, width, height, 8)
 
             ' Convert the RGB data of Vimage1 into pal color index and 
@@ -367,14 +365,14 @@ Partial Public Class Form1
 
             '' Create the output 1-bit image and convert from 8 to 1
             '' Create an OutputVImage so that we can preserve the input data
-            If vimage.BuffWidth <> 0 Then freeimage(vimage)
+            If vimage.buffwidth <> 0 Then freeimage(vimage)
             rcode = allocimage(vimage, width, height, 1)
             Nodither = 1
             rcode = convert8bitto1bit(Nodither, vimage3, vimage)
 
             ' free the vimage 24 and 8
-            If vimage3.BuffWidth <> 0 Then freeimage(vimage3)
-            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+            If vimage3.buffwidth <> 0 Then freeimage(vimage3)
+            If vimage2.buffwidth <> 0 Then freeimage(vimage2)
         Catch ex As Exception
             MessageBox.Show("Error.  Cannot create Vimage1.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -396,7 +394,6 @@ Partial Public Class Form1
         Dim stride As Integer
         Dim width As Integer
         Dim height As Integer
-        Dim IntPtr1 As IntPtr
 
         Try
             width = pageimage.Width
@@ -405,28 +402,27 @@ Partial Public Class Form1
             bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
             pptr = bmp.Scan0
             ' For now, just assume there is only one plane.
-            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+            If vimage2.buffwidth <> 0 Then freeimage(vimage2)
             rcode = allocimage(vimage2, width, height, 24)
             stride = bmp.Stride
-            memptr = vimage2.Ibuff
+            memptr = vimage2.ibuff
             For i = 0 To height - 1
-                k = i * stride
-                ' This is where you would want to do the actual 
-                t = (height - i - 1) * vimage2.BuffWidth
+                ' This is where you would want to do the actual
                 ' processing of the input data.
+                k = i * stride
+                t = (height - i - 1) * vimage2.buffwidth
                 CopyData(memptr + t, pptr + k, width * 3)
             Next
             pageimage.UnlockBits(bmp)
 
             If deletebmp Then pageimage.Dispose()
-            IntPtr1 = Nothing
-            If vimage.BuffWidth <> 0 Then freeimage(vimage)
+            If vimage.buffwidth <> 0 Then freeimage(vimage)
             rcode = allocimage(vimage, width, height, 8)
 
             ' Convert the RGB data of Vimage1 into pal color index and 
             ' place into Vimage8bit
             rcode = convertrgbtopal(235, vimage2, vimage)
-            If vimage2.BuffWidth <> 0 Then freeimage(vimage2)
+            If vimage2.buffwidth <> 0 Then freeimage(vimage2)
         Catch ex As Exception
             MessageBox.Show("Error.  Cannot create Vimage8.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -456,15 +452,15 @@ Partial Public Class Form1
             bmp = pageimage.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
             pptr = bmp.Scan0
             ' For now, just assume there is only one plane.
-            If vimage.BuffWidth <> 0 Then freeimage(vimage)
+            If vimage.buffwidth <> 0 Then freeimage(vimage)
             rcode = allocimage(vimage, width, height, 24)
             stride = bmp.Stride
-            memptr = vimage.Ibuff
+            memptr = vimage.ibuff
             For i = 0 To height - 1
-                k = i * stride
-                ' This is where you would want to do the actual 
-                t = (height - i - 1) * vimage.BuffWidth
+                ' This is where you would want to do the actual
                 ' processing of the input data.
+                k = i * stride
+                t = (height - i - 1) * vimage.buffwidth
                 CopyData(memptr + t, pptr + k, width * 3)
             Next
             pageimage.UnlockBits(bmp)
@@ -639,7 +635,7 @@ Partial Public Class Form1
             centred.Alignment = StringAlignment.Center
             centred.LineAlignment = StringAlignment.Center
             g.Clear(Color.White)
-            g.DrawString("DEMO", New Font(FontFamily.GenericSansSerif, 360, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, New RectangleF(0, 0, 1700, 2200), centred)
+            g.DrawString("DEMO", New Font(FontFamily.GenericSansSerif, 360, FontStyle.Bold, GraphicsUnit.Pixel), Brushes.Black, New RectangleF(0, 0, demo.Width, demo.Height), centred)
             g.Dispose()
             createvimage_1bit(demo, True)
             ' The page moves to vimage_demo, so that loading pages into vimage leaves it alone.
@@ -1062,7 +1058,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' A rectangle in PictureBox2's coordinates as the page's pixels, through the size shown.
     ''' </summary>
-    Private Function topage(ByVal r As Rectangle) As Rectangle
+    Private Function topagepixels(ByVal r As Rectangle) As Rectangle
         Dim sx As Double = img.Width / PictureBox2.Image.Width
         Dim sy As Double = img.Height / PictureBox2.Image.Height
         Return Rectangle.Intersect(Rectangle.FromLTRB(CInt(r.Left * sx), CInt(r.Top * sy), CInt(r.Right * sx), CInt(r.Bottom * sy)), New Rectangle(0, 0, img.Width, img.Height))
@@ -1102,7 +1098,7 @@ Partial Public Class Form1
     Private Sub AcceptRedactions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcceptCompleteToolStripMenuItem.Click, ConfirmUnconfirmedRedactionToolStripMenuItem.Click
         Try
             For i As Integer = 0 To lastrect2
-                fillarea(topage(rect2(i)), rect2level(i))
+                fillarea(topagepixels(rect2(i)), rect2level(i))
             Next
             lastrect2 = -1
             MouseUpMethod = ""
@@ -1151,9 +1147,9 @@ Partial Public Class Form1
         Dim b As Point = PictureBox2.PointToClient(endpoint)
         Try
             If MouseUpMethod = "clean" Then
-                fillarea(topage(Rectangle.FromLTRB(Math.Min(a.X, b.X), Math.Min(a.Y, b.Y), Math.Max(a.X, b.X), Math.Max(a.Y, b.Y))), 255)
+                fillarea(topagepixels(Rectangle.FromLTRB(Math.Min(a.X, b.X), Math.Min(a.Y, b.Y), Math.Max(a.X, b.X), Math.Max(a.Y, b.Y))), 255)
             ElseIf MouseUpMethod = "deskew" Then
-                Dim line As Rectangle = topage(New Rectangle(0, 0, Math.Abs(b.X - a.X), Math.Abs(b.Y - a.Y)))
+                Dim line As Rectangle = topagepixels(New Rectangle(0, 0, Math.Abs(b.X - a.X), Math.Abs(b.Y - a.Y)))
                 turnpage(Math.Atan2(Math.Sign(b.Y - a.Y) * line.Height, Math.Sign(b.X - a.X) * line.Width) * 180 / Math.PI)
             End If
             MouseUpMethod = ""
@@ -1512,7 +1508,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Shows the first blank page after the one on show; with none, the page on show stays.
     ''' </summary>
-    Private Sub MoveToNextBlankPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToNextPlankPageToolStripMenuItem.Click
+    Private Sub MoveToNextBlankPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveToNextBlankPageToolStripMenuItem.Click
         Dim shown As Integer = currentpage
         For i As Integer = shown + 1 To ListBox1.Items.Count - 1
             openpage(i, False)

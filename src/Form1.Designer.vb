@@ -174,7 +174,7 @@ Partial Class Form1
         Me.ToolStripMenuItemExcludePage = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItemMovePage = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
-        Me.MoveToNextPlankPageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MoveToNextBlankPageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.ContextMenuConfirmTripple = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.AcceptCompleteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -1500,7 +1500,7 @@ Partial Class Form1
         '
         'ContextMenuStripThumbnails
         '
-        Me.ContextMenuStripThumbnails.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItemExcludePage, Me.ToolStripMenuItemMovePage, Me.ToolStripSeparator2, Me.MoveToNextPlankPageToolStripMenuItem})
+        Me.ContextMenuStripThumbnails.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItemExcludePage, Me.ToolStripMenuItemMovePage, Me.ToolStripSeparator2, Me.MoveToNextBlankPageToolStripMenuItem})
         Me.ContextMenuStripThumbnails.Name = "ContextMenuStripThumbnails"
         Me.ContextMenuStripThumbnails.Size = New System.Drawing.Size(237, 76)
         '
@@ -1523,12 +1523,12 @@ Partial Class Form1
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(233, 6)
         '
-        'MoveToNextPlankPageToolStripMenuItem
+        'MoveToNextBlankPageToolStripMenuItem
         '
-        Me.MoveToNextPlankPageToolStripMenuItem.Image = CType(resources.GetObject("MoveToNextPlankPageToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.MoveToNextPlankPageToolStripMenuItem.Name = "MoveToNextPlankPageToolStripMenuItem"
-        Me.MoveToNextPlankPageToolStripMenuItem.Size = New System.Drawing.Size(236, 22)
-        Me.MoveToNextPlankPageToolStripMenuItem.Text = "Find and Go to Next Blank Page"
+        Me.MoveToNextBlankPageToolStripMenuItem.Image = CType(resources.GetObject("MoveToNextBlankPageToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.MoveToNextBlankPageToolStripMenuItem.Name = "MoveToNextBlankPageToolStripMenuItem"
+        Me.MoveToNextBlankPageToolStripMenuItem.Size = New System.Drawing.Size(236, 22)
+        Me.MoveToNextBlankPageToolStripMenuItem.Text = "Find and Go to Next Blank Page"
         '
         'GroupBox1
         '
@@ -1718,7 +1718,7 @@ Partial Class Form1
     Friend WithEvents ToolStripMenuItemExcludePage As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemMovePage As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents MoveToNextPlankPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveToNextBlankPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InsertPageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MovePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

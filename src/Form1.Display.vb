@@ -45,7 +45,7 @@ Partial Public Class Form1
             Else
                 sq1 = sq : sq2 = sq * Panel1.Height / Panel1.Width
             End If
-            If sq1 >= thumb_w And sq2 >= thumb_h Then sq = 0 'bug fix for load thumbnail on reversion
+            If sq1 >= thumb_w And sq2 >= thumb_h Then sq = 0
             '
             If sq1 > thumb_w Then sq1 = thumb_w - 1
             If sq2 > thumb_h Then sq2 = thumb_h - 1
@@ -100,13 +100,13 @@ Partial Public Class Form1
             FormWarning.Visible = False
             If displaysize = "size_width" Then
                 If PictureBox2.Image IsNot Nothing Then
-                    Dim ok As Int32
-                    ok = Panel1.Width - PictureBox2.Width
+                    Dim gap As Int32
+                    gap = Panel1.Width - PictureBox2.Width
                     ' The expected gap of 22 comes from get_metrics and the width set below: the
                     ' scale makes ww equal Panel1.Width - 20, and the box is ww - 2 wide, so any
                     ' other gap raises the warning. For example, with a 900 wide panel the box is
                     ' 878 and the gap is 22.
-                    If ok <> 22 Then
+                    If gap <> 22 Then
                         FormWarning.Left = Me.Left + (Me.Width - FormWarning.Width) / 2
                         FormWarning.Top = Me.Top + 200
                         FormWarning.Visible = True
@@ -118,13 +118,13 @@ Partial Public Class Form1
             If displaysize = "size_fit" Then 'smallest dimension
                 If PictureBox2.Image IsNot Nothing Then
                     If img.Height > img.Width Then
-                        Dim ok As Int32
-                        ok = Panel1.Height - PictureBox2.Height
+                        Dim gap As Int32
+                        gap = Panel1.Height - PictureBox2.Height
                         ' For a portrait page, get_metrics takes the scale from a panel height of
                         ' Me.Height - Panel1.Top - 64 (set in resizewindow), and the fit branch
                         ' above then grows the panel to Height - Top - 60. A page limited by
                         ' height therefore leaves a gap of 4, and 0 is also accepted.
-                        If ok <> 4 And ok <> 0 Then
+                        If gap <> 4 And gap <> 0 Then
                             FormWarning.Left = Me.Left + (Me.Width - FormWarning.Width) / 2
                             FormWarning.Top = Me.Top + 200
                             FormWarning.Visible = True
@@ -177,7 +177,7 @@ Partial Public Class Form1
             'anything upto 5 thmbnails are allowed, starting from the VScrollBar3.Value
             Dim ii As Int32, pagenum As Int32, dpiH As Int32, dpiV As Int32, rez As Int32
             Dim w1 As Int32, h1 As Int32, btcnt As Int32, ratio As Single
-            Dim lpvtd As victor.TiffDataEx
+            Dim pageinfo As TiffDataEx
             Dim lastpage As Int32
             For ii = 0 To 4
                 'check if the image being retrieved is the last one in the list
@@ -194,25 +194,25 @@ Partial Public Class Form1
                     Dim pagefile As String = sourcefile, pageindex As Integer = pagenum
                     If IO.File.Exists(tempfolder & "page" & pagenum & ".tif") Then pagefile = tempfolder & "page" & pagenum & ".tif" : pageindex = 0
                     'get info about the page
-                    rcode = tiffinfopagebyindexex(pagefile, lpvtd, pageindex)
-                    w1 = lpvtd.width : h1 = lpvtd.length : btcnt = lpvtd.vbitcount
+                    rcode = tiffinfopagebyindexex(pagefile, pageinfo, pageindex)
+                    w1 = pageinfo.width : h1 = pageinfo.length : btcnt = pageinfo.vbitcount
                     'get the dpi for the selected page
                     tiffgetxyresolutionpagebyindex(pagefile, dpiH, dpiV, rez, pageindex)
                     rcode = allocimage(vimage2, w1, h1, btcnt)
                     rcode = loadtifpagebyindex(pagefile, vimage2, pageindex)
                     img2 = Bitmap.FromHbitmap(vimage2.hBitmap)
                     ' Pages wider than 480 pixels are first redrawn smaller by a whole-number
-                    ' factor (rat2 is Int32). For example, 2550 / 480 = 5.31 rounds to 5, giving a
+                    ' factor. For example, 2550 / 480 = 5.31 rounds to 5, giving a
                     ' 510 pixel wide copy.
                     If w1 > 480 Then
-                        Dim rat2 As Int32
+                        Dim factor As Int32
                         Dim gdest As Graphics
                         Dim bdest As Bitmap
                         Dim sourcerect, destrect As Rectangle
                         'get scale factor (applies to both width and length)
-                        rat2 = w1 / 480
+                        factor = w1 / 480
                         'resample image to smaller scale
-                        bdest = New Bitmap(img2.Width / rat2, img2.Height / rat2, Format24bppRgb)
+                        bdest = New Bitmap(img2.Width / factor, img2.Height / factor, Format24bppRgb)
                         'create surface from bitmap for high quality imaging
                         gdest = Graphics.FromImage(bdest)
                         gdest.Clear(Color.White)
@@ -310,7 +310,7 @@ Partial Public Class Form1
             ' This keeps the range label inside the list. For example, with 12 entries and a value
             ' of 10 it shows "Pages 11 - 12".
             If VScrollBar3.Value + 5 > ListBox1.Items.Count Then
-                lastpage = ListBox1.Items.Count 'bug fix
+                lastpage = ListBox1.Items.Count
             Else
                 lastpage = VScrollBar3.Value + 5
             End If
@@ -391,7 +391,7 @@ Partial Public Class Form1
         Application.DoEvents()
         ' The Tag on each page box holds its slot number, 1 to 5, so the list position is the
         ' scrollbar value + slot - 1.
-        Dim n As Int32 = sender.tag
+        Dim n As Int32 = sender.Tag
         'VScrollbar value = starting image for display
         openpage(VScrollBar3.Value + n - 1, True)
     End Sub
@@ -471,13 +471,13 @@ Partial Public Class Form1
             ' and is swallowed by the Catch.
             sourcefile = ListNextPrior.Items(currentnextprior)
             If File.Exists(sourcefile) = False Then
-                Dim xx As String
+                Dim msg As String
                 If np = -1 Then
-                    xx = sourcefile & " file does not exist. Please try prior file."
+                    msg = sourcefile & " file does not exist. Please try prior file."
                 Else
-                    xx = sourcefile & " file does not exist. Please try next file."
+                    msg = sourcefile & " file does not exist. Please try next file."
                 End If
-                MessageBox.Show(xx, "Open File", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(msg, "Open File", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 recentfile_off = 0
                 Exit Try
             End If
@@ -561,7 +561,6 @@ Partial Public Class Form1
             marker2.Visible = False
             Label3.Text = ""
         Catch ex As Exception
-            'xERX
         End Try
     End Sub
 
@@ -569,9 +568,8 @@ Partial Public Class Form1
         Try
             ' Thumbnails are rebuilt only when scrolling ends, not on every step. The + 1 offsets
             ' the - 1 applied inside createthumbnails.
-            If e.Type = ScrollEventType.EndScroll Then createthumbnails(sender.value + 1)
+            If e.Type = ScrollEventType.EndScroll Then createthumbnails(sender.Value + 1)
         Catch ex As Exception
-            'xERX
         End Try
     End Sub
 
@@ -610,7 +608,6 @@ Partial Public Class Form1
                 size_it_zoom()
             End If
         Catch ex As Exception
-            'xERX
         End Try
     End Sub
     '
@@ -628,13 +625,10 @@ Partial Public Class Form1
             Exit Sub
         End If
         If PictureBox2.Cursor = Cursors.Cross Then
-            Dim pictureScreen As Point
-            pictureScreen = New Point(e.X, e.Y)
             ' Start and end are set to the same screen point, so a new drag begins with an empty
             ' rectangle.
-            startpoint = Me.PictureBox2.PointToScreen(pictureScreen)
-            pictureScreen = New Point(e.X, e.Y)
-            endpoint = Me.PictureBox2.PointToScreen(pictureScreen)
+            startpoint = Me.PictureBox2.PointToScreen(New Point(e.X, e.Y))
+            endpoint = startpoint
             rect.Size = New Size(0, 0)
             Exit Sub
         End If

@@ -78,7 +78,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ex As Exception
         Dim openkey As Microsoft.Win32.RegistryKey
         Dim waterkey As Microsoft.Win32.RegistryKey
         Dim servicekey As Microsoft.Win32.RegistryKey
@@ -88,10 +87,9 @@ Partial Public Class Form1
         Dim s1 As String
         Try
             appname = "TIFF FixIT "
-            Me.Text = "TIFF FixIT " & Application.ProductVersion.Substring(0, 4)
+            Me.Text = appname & Application.ProductVersion.Substring(0, 4)
             frmMain = Me
-            ' Clears 33000 entries, so thumbs must hold at least that many.
-            Array.Clear(thumbs, 0, 33000)
+            Array.Clear(thumbs, 0, thumbs.Length)
             'get license code
             openkey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Daldanor Inc\TIFF FixIT", True)
             If openkey IsNot Nothing Then
@@ -243,15 +241,15 @@ Partial Public Class Form1
             s1 = "Please ensure that effected"
             s1 = s1 & vbCrLf & "files are safely backed up!"
             Label1.Text = s1
-            Arg = ""
+            arg = ""
             ' Index 0 is the program path, so the first user argument is index 1. Only an existing
             ' file is kept, and Form1_Activate opens it once the form is shown.
             If Environment.GetCommandLineArgs.GetUpperBound(0) > 0 Then
                 Dim args() As String = Environment.GetCommandLineArgs
-                Arg = args(1)
+                arg = args(1)
             End If
-            If System.IO.File.Exists(Arg) Then
-                startfile = Arg
+            If System.IO.File.Exists(arg) Then
+                startfile = arg
             End If
 
             ' Centres FormWarning horizontally on the form, e.g. a 400-wide warning on a 1000-wide
@@ -404,9 +402,8 @@ Partial Public Class Form1
                 Exit Function
             End If
 
-            ' Clears the first 999 rectangles, so rect2 must hold at least that many. lastrect2 =
-            ' -1 marks none pending.
-            Array.Clear(rect2, 0, 999)
+            ' lastrect2 = -1 marks none pending.
+            Array.Clear(rect2, 0, rect2.Length)
             lastrect2 = -1
             currentpage = p
             ' From here p is the source page index taken from ListBox1, which maps display
@@ -419,7 +416,7 @@ Partial Public Class Form1
             End If
             ' An edited page is kept as a single-page file named after its source index. When that
             ' file exists it is shown instead of the source page.
-            Dim tfile As String = tempfolder & "page" & CStr(p) & ".tif"
+            Dim tfile As String = tempfolder & "page" & p & ".tif"
             If IO.File.Exists(tfile) Then
                 ' The previous Image is released before its source buffer is freed and a new one
                 ' allocated.
@@ -454,7 +451,7 @@ Partial Public Class Form1
                     freeimage(vimage)
                 End If
 
-                rcode = tiffinfopagebyindexex(sourcefile, tiffinfo2, CInt(p))
+                rcode = tiffinfopagebyindexex(sourcefile, tiffinfo2, p)
                 newwidth = tiffinfo2.width
                 newheight = tiffinfo2.length
 
@@ -470,13 +467,13 @@ Partial Public Class Form1
                 props(p).imageheight = newheight
                 tiffgetxyresolutionpagebyindex(sourcefile, props(p).resx, props(p).resy, rez, p)
                 rcode = allocimage(vimage, newwidth, newheight, props(p).color)
-                rcode = loadtifpagebyindex(sourcefile, vimage, CInt(p))
+                rcode = loadtifpagebyindex(sourcefile, vimage, p)
                 img = Image.FromHbitmap(vimage.hBitmap)
                 img.SetResolution(props(p).resx, props(p).resy)
 
                 If rcode <> 0 Then
                     ' p + 1 shows the source page number counted from 1.
-                    MessageBox.Show("Error opening page " & (CStr(p + 1)) & ".  " & rcode, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                    MessageBox.Show("Error opening page " & (p + 1) & ".  " & rcode, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     Exit Function
                 End If
                 If show Then
@@ -648,13 +645,12 @@ Partial Public Class Form1
     Sub showinformation()
 
         Dim s As String
-        Dim s2 As String
         Dim s1 As String
         Dim ff As String
         Dim ms As String
-        Dim pageguard As Integer
+        Dim p As Integer
         Try
-            pageguard = ListBox1.Items(currentpage)
+            p = ListBox1.Items(currentpage)
             s = "Page    " & (currentpage + 1) & " of " & ListBox1.Items.Count
             ' When display order differs from source order, the source page number is added, e.g.
             ' "Page 3 of 10 (5)" when display page 3 is source page 5.
@@ -662,16 +658,16 @@ Partial Public Class Form1
                 s = s & "    (" & (ListBox1.Items(currentpage) + 1) & ")"
             End If
             s = s & vbCrLf
-            s = s & "Size     " & props(pageguard).imagewidth & " x " & props(pageguard).imageheight & vbCrLf
-            s = s & "Res     " & props(pageguard).resx & " x " & props(pageguard).resy & vbCrLf
-            s = s & "Colors  " & props(pageguard).color & vbCrLf
+            s = s & "Size     " & props(p).imagewidth & " x " & props(p).imageheight & vbCrLf
+            s = s & "Res     " & props(p).resx & " x " & props(p).resy & vbCrLf
+            s = s & "Colors  " & props(p).color & vbCrLf
             ff = ""
             ' Fill order 2 and multi-strip pages are flagged on the TIFF line.
-            If props(pageguard).fillorder = 2 Then ff = " F2"
+            If props(p).fillorder = 2 Then ff = " F2"
             ms = ""
-            If props(pageguard).multistrip Then ms = " MS "
-            s1 = props(pageguard).tiffcompression.ToString() & " "
-            If s1 = "" Then s1 = props(pageguard).tiffcompression.ToString()
+            If props(p).multistrip Then ms = " MS "
+            s1 = props(p).tiffcompression.ToString() & " "
+            If s1 = "" Then s1 = props(p).tiffcompression.ToString()
             s = s & "TIFF     " & s1 & ff & ms & vbCrLf
             LabelInfo.Text = s
             LabelInfo.Visible = True

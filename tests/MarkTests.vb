@@ -192,10 +192,10 @@ Public Class MarkTests
         Pages.Run("tiffcp", seven & ",0 " & text & " " & specks & " " & seven & ",2 " & target)
         Using user As New User
             OpenTests.OpenFile(user, target)
-            user.Form.MoveToNextPlankPageToolStripMenuItem.PerformClick()
+            user.Form.MoveToNextBlankPageToolStripMenuItem.PerformClick()
             Assert.Contains("Page    3 of 4", user.Form.LabelInfo.Text)
             user.Answer("Find Blank Page", "OK")
-            user.Perform(Sub() user.Form.MoveToNextPlankPageToolStripMenuItem.PerformClick())
+            user.Perform(Sub() user.Form.MoveToNextBlankPageToolStripMenuItem.PerformClick())
             Assert.Contains("Page    3 of 4", user.Form.LabelInfo.Text)
         End Using
     End Sub
